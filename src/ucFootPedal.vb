@@ -283,7 +283,9 @@ Public Class ucFootPedal
                 ' The loop index doubles as the assignment type, so 0, 1 and 2 must match
                 ' PedalAction, FKey and ModifierKey in eAssignmentTypes as
                 ' LoadAssignmentComboBoxes reads them.
-                Dim row As DataRow = PedalAssignmentTable.NewRow
+                ' The user's row of this type is updated; a new row is added only when there is none.
+                Dim rows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & i)
+                Dim row As DataRow = If(rows.Length > 0, rows(0), PedalAssignmentTable.NewRow)
                 With row
                     .Item("strUserName") = clsSharedMethod.CStrNull(UserName, "")
                     .Item("lngAssignmentType") = i
@@ -303,7 +305,7 @@ Public Class ucFootPedal
                             .Item("lngRightButtonKey") = clsSharedMethod.CIntNull(cboRightModKey.SelectedValue, 0)
                     End Select
                 End With
-                PedalAssignmentTable.Rows.Add(row)
+                If row.RowState = DataRowState.Detached Then PedalAssignmentTable.Rows.Add(row)
             Next
 
             ' GetChanges returns only rows added or modified since the last AcceptChanges, and

@@ -261,7 +261,7 @@ Partial Public Class ucPlayLite
             "JOIN (" & ControlChars.NewLine & _
             "      SELECT DISTINCT strUserName FROM tblDictation WHERE blnDeleted=0" & ControlChars.NewLine & _
             "     ) ud ON ud.strUserName=u.sUserName " & ControlChars.NewLine & _
-            "ORDER BY u.PhysName "
+            "ORDER BY PhysName "
         Return strSQL
     End Function
     ''' <summary>
@@ -367,7 +367,7 @@ Partial Public Class ucPlayLite
             ' Nothing from GetSettings leaves every current setting unchanged.
             If m_strctSettings Is Nothing Then Return
 
-            tbarSpeed.Value = clsSharedMethod.CIntNull(m_strctSettings.lngPlaybackSpeed)
+            tbarSpeed.Value = clsSharedMethod.CIntNull(IIf(m_strctSettings.lngPlaybackSpeed = 0, 1, m_strctSettings.lngPlaybackSpeed))
 
             m_FontName = m_strctSettings.strFontName
             m_FontSize = m_strctSettings.intFontSize
@@ -420,6 +420,7 @@ Partial Public Class ucPlayLite
                     .Item("blnINISynched") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(dr.Item("blnINISynched")))
                     .Item("blnAutoCapitalization") = clsSharedMethod.CBit(m_blnUseAutoCapitalization)
                 End With
+                If dr.RowState = DataRowState.Detached Then PlaybackSettings.Rows.Add(dr)
             End If
         Catch ex As Exception
             Throw

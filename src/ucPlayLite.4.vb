@@ -364,6 +364,8 @@ Partial Public Class ucPlayLite
          If dgvTrans.MySelectedRows.Count < 1 Then Exit Sub
 
          '8/21/2008 - 2287 - updates word/line count for newly selected dictation
+         m_lngWordCount = ReadPreviousSaveCount(CLngNull(CType(DictationBinding.Current, DataRowView)("lngDictID")), clsZalravio.eCountType.Word)
+         m_lngLineCount = ReadPreviousSaveCount(CLngNull(CType(DictationBinding.Current, DataRowView)("lngDictID")), clsZalravio.eCountType.Line)
          cboCountType_SelectedValueChanged(Me, New EventArgs)
 
          '2287 - 8/12/08 - Moved this section of code down AFTER above code that was AFTER selecting from combo.  If placed before then error occurs

@@ -157,6 +157,72 @@ Partial Public Class ucPlayLite
         End Try
     End Function
 
+    ''' <summary>
+    ''' Writes the typed text and its counts to the database and updates the session totals; with
+    ''' pSubmit the dictation is also marked transcribed and its narrative plan finished when no
+    ''' dictation of it is left untranscribed.
+    ''' </summary>
+    Private Sub Save(ByVal pSubmit As Boolean)
+        Try
+            If DictationBinding.Current Is Nothing Then Exit Sub
+            Dim drv As DataRowView = CType(DictationBinding.Current, DataRowView)
+
+            ' The session totals subtract the text saved before, so they are updated first.
+            UpdateDictationSesions()
+
+            m_lngWordCount = GetWordCount()
+            m_lngLineCount = GetLineCount()
+            drv("lngWordCount") = m_lngWordCount
+            drv("lngLineCount") = m_lngLineCount
+            If pSubmit Then drv("blnTranscribed") = 1
+            DictationBinding.EndEdit()
+            RecordDictationChanges()
+            cboCountType_SelectedValueChanged(Me, New EventArgs)
+
+            If pSubmit Then
+                Dim lngPlanID As Long = GetNarrPlanID(CLngNull(drv("lngDictID")), CStrNull(drv("strForm")), CStrNull(drv("strNarrType")))
+                If lngPlanID > 0 Then UpdateNarrativeTranscriptionFinished(lngPlanID)
+            End If
+
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes the changed dictation rows (typed text, counts, transcribed, deleted) to tblDictation.
+    ''' </summary>
+    Private Sub RecordDictationChanges()
+        Try
+            Dim dt As DataTable = DictationTable.GetChanges(DataRowState.Modified)
+            If dt Is Nothing Then Exit Sub
+
+            For Each dr As DataRow In dt.Rows
+                SQLExecCmd(CurrentDatabase, _
+                    "UPDATE tblDictation SET strTypedIn=@text, lngWordCount=@words, lngLineCount=@lines, blnTranscribed=@transcribed, blnDeleted=@deleted WHERE lngDictID=@id", _
+                    New Dictionary(Of String, Object) From {{"@text", CStrNull(dr("strTypedIn"))}, {"@words", CLngNull(dr("lngWordCount"))}, {"@lines", CLngNull(dr("lngLineCount"))}, _
+                                                            {"@transcribed", CBit(dr("blnTranscribed"))}, {"@deleted", CBit(dr("blnDeleted"))}, {"@id", CLngNull(dr("lngDictID"))}})
+            Next
+            DictationTable.AcceptChanges()
+
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts the transcription session row whose totals each save updates.
+    ''' </summary>
+    Private Sub StartSession()
+        Try
+            m_lngSessionID = GetFieldValue(Of Long)("autkey", CurrentDatabase, _
+                "INSERT INTO tblDictation_Session (strUserName, dteStartTime, dteEndTime) VALUES (@user, @start, @start) RETURNING autkey", _
+                New Dictionary(Of String, Object) From {{"@user", MyGlobals.Username}, {"@start", SysNow()}})
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
     Private Sub UpdatePlayPauseButton()
         Try
             ' The button follows the player's actual state rather than its own text, so it stays
@@ -183,7 +249,7 @@ Partial Public Class ucPlayLite
     ''' Writes the estimated line and word counts into the current dictation row and commits the
     ''' edit. Errors are logged, not rethrown.
     ''' </summary>
-    Private Sub rtbTypeIn_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rtbTypeIn_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTypeIn.Leave
         Try
 
             ' With no current dictation there is no row to update.

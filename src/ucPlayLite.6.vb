@@ -154,7 +154,7 @@ Partial Public Class ucPlayLite
     End Sub
 
 
-    Private Sub rtbTypeIn_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rtbTypeIn_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTypeIn.SelectionChanged
         Me.CaretPosition = Me.tbTypeIn.SelectionStart
     End Sub
 

@@ -71,7 +71,7 @@ Public Class ucPlaybackOptions
 
     Public ReadOnly Property IsAdd() As Boolean
         Get
-            Return (Me.SizesTable.Rows.Count < 1)
+            Return (Me.PlayBackOptionsTable.Rows.Count < 1)
         End Get
     End Property
 
@@ -195,15 +195,15 @@ Public Class ucPlaybackOptions
                         arrSQL.Add("INSERT INTO tblPlaybackSettings VALUES ('" & _
                         Replace(DllDeclarations.MyGlobals.Username, "'", "''") & "'," & _
                         CStrNull(dtr("lngFFRWInterval"), "") & "," & _
-                        CStrNull(dtr("blnRWOnPause"), "") & "," & _
+                        CBit(dtr("blnRWOnPause")) & "," & _
                         CLngNull(dtr("lngRWOnPauseInterval"), 0) & "," & _
                         CLngNull(dtr("lngFilterType"), 0) & "," & _
                         CLngNull(dtr("lngPlaybackSpeed"), 0) & ",'" & _
                         Replace(CStrNull(dtr("strFontName"), ""), "'", "''") & "'," & _
-                        CStrNull(dtr("blnBold"), "") & "," & _
-                        CStrNull(dtr("blnItalic"), "") & "," & _
+                        CBit(dtr("blnBold")) & "," & _
+                        CBit(dtr("blnItalic")) & "," & _
                         CIntNull(dtr("intFontSize"), 0) & "," & _
-                        CStrNull(dtr("blnDownloadOnLoad"), "") & "," & _
+                        CBit(dtr("blnDownloadOnLoad")) & "," & _
                         CIntNull(dtr("intCharsPerLine"), 0) & ",'" & _
                         CDateNull(dtr("dteEarliestDictation"), #1/1/1900#) & "'" & " )")
 
@@ -255,7 +255,7 @@ Public Class ucPlaybackOptions
 
     Private Function ReturnSettings() As clsZalravio.sPlaybackSettings
 
-        Dim Settings As clsZalravio.sPlaybackSettings
+        Dim Settings As New clsZalravio.sPlaybackSettings
         ' Reads the current row, so null columns fall back to 0, False, empty or 1 January 1900.
         Dim drv As DataRowView = CType(PlaybackOptionsBinding.Current, DataRowView)
 
@@ -270,6 +270,7 @@ Public Class ucPlaybackOptions
             .blnItalic = CBoolNull(drv("blnItalic"), False)
             .intFontSize = CIntNull(drv("intFontSize"), 0)
             .intCharsPerLine = CIntNull(drv("intCharsPerLine"), 0)
+            .blnDownloadOnLoad = CBoolNull(drv("blnDownloadOnLoad"), False)
 
             .dteEarliestDictation = CDateNull(drv("dteEarliestDictation"), #1/1/1900#)
         End With
