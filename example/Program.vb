@@ -15,11 +15,11 @@ Module Program
         DllDeclarations.MyGlobals.Username = If(args.Length > 1, args(1), clsSharedMethod.ReadUserIniValue("signin", "username", "", False))
 
         Select Case args(0)
-            Case "ucPlayLite" : New ucPlayLite().ShowDialogOnMdiChild()
-            Case "ucPlay" : New ucPlay().ShowDialogOnMdiChild()
-            Case "ucFootPedal" : New ucFootPedal().ShowDialogOnMdiChild()
-            Case "ucSpellCheckTest" : New ucSpellCheckTest().ShowDialogOnMdiChild()
-            Case "ucSpellcheckSettings" : New ucSpellcheckSettings().ShowDialogOnMdiChild()
+            Case "ucPlayLite" : Call New ucPlayLite().ShowDialogOnMdiChild()
+            Case "ucPlay" : Call New ucPlay().ShowDialogOnMdiChild()
+            Case "ucFootPedal" : Call New ucFootPedal().ShowDialogOnMdiChild()
+            Case "ucSpellCheckTest" : Call New ucSpellCheckTest().ShowDialogOnMdiChild()
+            Case "ucSpellcheckSettings" : Call New ucSpellcheckSettings().ShowDialogOnMdiChild()
             Case "ucPlaybackOptions"
                 Dim s As clsZalravio.sPlaybackSettings = ucPlaybackOptions.GetSettings()
                 If s Is Nothing Then

@@ -20,7 +20,7 @@ wav() {
 mkdir -p /tmp/zalravio/source /tmp/zalravio/audio
 for i in 1 2 3 4; do wav /tmp/zalravio/source/dict$i.wav $((10 + i * 5)); done
 
-dotnet build -v q -nologo example/example.vbproj -o /tmp/zalravio/bin >/dev/null
+dotnet build -v q -nologo example/example.vbproj -o /tmp/zalravio/bin > /tmp/zalravio/build.log || { cat /tmp/zalravio/build.log; exit 1; }
 if [ -n "${DISPLAY:-}" ]; then
     mono /tmp/zalravio/bin/example.exe "$@"
 else

@@ -152,7 +152,7 @@ Public Class clsZalravio
     ''' </summary>
     Public Shared Function DownloadAudioOnLoad(ByVal pForce As Boolean) As Long
         Dim lngCount As Long = 0
-        If Not pForce AndAlso Not CBoolNull(clsDataAccess.GetFieldValue(Of Object)("blnDownloadOnLoad", CurrentDatabase, "SELECT blnDownloadOnLoad FROM tblPlaybackSettings WHERE strUserName=@user", New Dictionary(Of String, Object) From {{"@user", MyGlobals.Username}})) Then Return 0
+        If Not pForce AndAlso 0 = CLngNull(clsDataAccess.GetFieldValue(Of Long)("blnDownloadOnLoad", CurrentDatabase, "SELECT blnDownloadOnLoad FROM tblPlaybackSettings WHERE strUserName=@user", New Dictionary(Of String, Object) From {{"@user", MyGlobals.Username}})) Then Return 0
 
         For Each dr As DataRow In DictationTable.Select("blnDeleted=0")
             Dim strFile As String = CStrNull(dr("strFile"), "")

@@ -525,6 +525,8 @@ Partial Public Class ucPlayLite
             btnStop.Enabled = False
             tbarVolume.Value = mPlayer.settings.volume
 
+            clsZalravio.DownloadAudioOnLoad(False)
+
             With mPlayer
                 .CreateControl()
                 ' With autoStart off, assigning URL loads the file without playing it until
@@ -542,6 +544,8 @@ Partial Public Class ucPlayLite
             End With
 
             m_blnLoading = False
+            ' The first dictation is selected as the list loads: its audio is loaded like any selection.
+            dgvTrans_SelectionChanged(Me, New EventArgs)
 
         Catch ex As Exception
             clsErrorLog.WriteErrorLog(ex)

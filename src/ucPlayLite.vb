@@ -105,7 +105,7 @@ Partial Public Class ucPlayLite
     Private _ds As DataSet
     Private _bs As BindingSource
 
-    Private m_blnLoading As Boolean
+    Private m_blnLoading As Boolean = True
 
     Private m_TypeFilter As Integer
     Private m_PlaybackSpeed As Integer

@@ -35,7 +35,11 @@ Namespace qualafen.data
 
         Public Shared Function CStrNull(ByVal obj As Object, Optional ByVal pDefault As String = "") As String
             If IsNull(obj) Then Return pDefault
-            Return CStr(obj)
+            Try
+                Return CStr(obj)
+            Catch ex As InvalidCastException
+                Return obj.ToString
+            End Try
         End Function
 
         Public Shared Function CIntNull(ByVal obj As Object, Optional ByVal pDefault As Integer = 0) As Integer
