@@ -294,6 +294,8 @@ Public Class ucPlaybackOptions
 
 #Region "form events"
     Private Sub ucPlaybackOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' A user with no settings row gets a new one, so that the bound controls edit it.
+        If Me.IsAdd Then Me.AddNewRow()
         Me.Binddata()
     End Sub
 
@@ -355,7 +357,6 @@ Public Class ucPlaybackOptions
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        If Me.IsAdd Then Me.AddNewRow()
         ' Commits any pending edit in the bound controls to the table; without it GetChanges would
         ' miss the last change.
         PlaybackOptionsBinding.EndEdit()
