@@ -38,7 +38,7 @@ Partial Public Class ucPlayLite
             ' must add a table named TNAME_SETTINGS. Otherwise this check runs on every read and
             ' the lookup below returns Nothing.
             If Not _ds.Tables.Contains(TNAME_SETTINGS) Then
-                FillPBSettingsTable()
+                FillPBSettingsTable(_ds)
             End If
 
             Return _ds.Tables.Item(TNAME_SETTINGS)
@@ -50,7 +50,7 @@ Partial Public Class ucPlayLite
             ' The same lazy caching applies here. FillCountTable must add a table named
             ' TNAME_COUNT, or the lookup below returns Nothing.
             If Not _ds.Tables.Contains(TNAME_COUNT) Then
-                FillCountTable()
+                FillCountTable(_ds)
             End If
 
             Return _ds.Tables.Item(TNAME_COUNT)

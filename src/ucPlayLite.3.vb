@@ -55,7 +55,7 @@ Partial Public Class ucPlayLite
             ' requery. The Contains check also prevents Tables.Add from failing on a duplicate
             ' table name.
             If Not _ds.Tables.Contains(TNAME_USERS) Then
-                FillUsersTable()
+                FillUsersTable(_ds)
             End If
 
             Return _ds.Tables(TNAME_USERS)
@@ -64,7 +64,7 @@ Partial Public Class ucPlayLite
     Public ReadOnly Property PatientsWithDictation() As DataTable
         Get
             If Not _ds.Tables.Contains(TNAME_PATIENTS) Then
-                FillPatientsTable()
+                FillPatientsTable(_ds)
             End If
 
             Return _ds.Tables(TNAME_PATIENTS)
@@ -73,7 +73,7 @@ Partial Public Class ucPlayLite
     Public ReadOnly Property NarrativeTypesWithDictation() As DataTable
         Get
             If Not _ds.Tables.Contains(TNAME_NARRATIVES) Then
-                FillNarrTypesTable()
+                FillNarrTypesTable(_ds)
             End If
 
             Return _ds.Tables(TNAME_NARRATIVES)
@@ -105,7 +105,7 @@ Partial Public Class ucPlayLite
     End Sub
 
 
-    Private Sub FillPBSettingsTable()
+    Friend Shared Sub FillPBSettingsTable(ByVal pDataSet As DataSet)
         Try
             ' Single quotes are doubled so that a user name containing an apostrophe stays inside
             ' the SQL string literal.
@@ -115,35 +115,35 @@ Partial Public Class ucPlayLite
 
             ' Adding a second table named TNAME_SETTINGS to the same DataSet throws, so this is
             ' meant to run once per DataSet.
-            _ds.Tables.Add(dt)
+            pDataSet.Tables.Add(dt)
 
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub FillUsersTable()
+    Friend Shared Sub FillUsersTable(ByVal pDataSet As DataSet)
         Try
-            Dim dt As DataTable = clsDataAccess.GetDT(clsDataAccess.enumDatabaseRef.main, Me.DictationUsersSQLString())
+            Dim dt As DataTable = clsDataAccess.GetDT(clsDataAccess.enumDatabaseRef.main, DictationUsersSQLString())
             dt.TableName = TNAME_USERS
 
-            _ds.Tables.Add(dt)
+            pDataSet.Tables.Add(dt)
 
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub FillPatientsTable()
+    Friend Shared Sub FillPatientsTable(ByVal pDataSet As DataSet)
         Try
-            Dim dt As DataTable = clsDataAccess.GetDT(clsDataAccess.enumDatabaseRef.main, Me.DictationPatientsSQLString())
+            Dim dt As DataTable = clsDataAccess.GetDT(clsDataAccess.enumDatabaseRef.main, DictationPatientsSQLString())
             dt.TableName = TNAME_PATIENTS
 
-            _ds.Tables.Add(dt)
+            pDataSet.Tables.Add(dt)
 
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub FillNarrTypesTable()
+    Friend Shared Sub FillNarrTypesTable(ByVal pDataSet As DataSet)
         Try
             ' The empty first row gives the combo box a blank choice, and it sorts first under
             ' ORDER BY strDesc. LETTER is listed as a fixed entry alongside the allowed types from
@@ -163,7 +163,7 @@ Partial Public Class ucPlayLite
             Dim dt As DataTable = clsDataAccess.GetDT(clsDataAccess.enumDatabaseRef.dictations, strSQL)
             dt.TableName = TNAME_NARRATIVES
 
-            _ds.Tables.Add(dt)
+            pDataSet.Tables.Add(dt)
 
         Catch ex As Exception
             Throw
@@ -206,7 +206,7 @@ Partial Public Class ucPlayLite
     ''' The table is built from the eCountType enum. Each value is paired with its name passed
     ''' through AddSpacing. A copy is added because dt is disposed when the Using block ends.
     ''' </summary>
-    Private Sub FillCountTable()
+    Friend Shared Sub FillCountTable(ByVal pDataSet As DataSet)
         Try
             Using dt As New DataTable
                 Dim strNames() As String
@@ -225,7 +225,7 @@ Partial Public Class ucPlayLite
 
                 dt.TableName = TNAME_COUNT
 
-                _ds.Tables.Add(dt.Copy)
+                pDataSet.Tables.Add(dt.Copy)
             End Using
 
         Catch ex As Exception
@@ -249,7 +249,7 @@ Partial Public Class ucPlayLite
     ''' Only users with at least one non-deleted dictation are listed, after a blank row used as the
     ''' empty choice.
     ''' </summary>
-    Private Function DictationUsersSQLString() As String
+    Friend Shared Function DictationUsersSQLString() As String
         Dim strSQL As String = _
             "SELECT " & ControlChars.NewLine & _
             "    '' AS PhysName,'' AS sUserName " & ControlChars.NewLine & _
@@ -268,7 +268,7 @@ Partial Public Class ucPlayLite
     ''' Patients are matched to dictations by SSN. Only dictations that are not deleted and have
     ''' blnPutToFTP = 1 count. The blank first row carries autkey 0.
     ''' </summary>
-    Private Function DictationPatientsSQLString() As String
+    Friend Shared Function DictationPatientsSQLString() As String
         Dim strSQL As String = _
             " SELECT '' AS PatName," & _
             "0 AS autkey " & _
@@ -366,11 +366,14 @@ Partial Public Class ucPlayLite
 
             ' Nothing from GetSettings leaves every current setting unchanged.
             If m_strctSettings Is Nothing Then Return
+            ' The dialog has saved the settings, in a new row for a user who had none: the cached
+            ' row is read again, so that Exit updates that row rather than adding another.
+            If _ds.Tables.Contains(TNAME_SETTINGS) Then _ds.Tables.Remove(TNAME_SETTINGS)
 
             tbarSpeed.Value = clsSharedMethod.CIntNull(IIf(m_strctSettings.lngPlaybackSpeed = 0, 1, m_strctSettings.lngPlaybackSpeed))
 
-            m_FontName = m_strctSettings.strFontName
-            m_FontSize = m_strctSettings.intFontSize
+            m_FontName = clsSharedMethod.CStrNull(IIf(m_strctSettings.strFontName <> "", m_strctSettings.strFontName, "MS Sans Serif"))
+            m_FontSize = clsSharedMethod.CIntNull(IIf(m_strctSettings.intFontSize <> 0, m_strctSettings.intFontSize, 8))
             m_FontBold = m_strctSettings.blnBold
             m_FontItalic = m_strctSettings.blnItalic
 
@@ -426,13 +429,13 @@ Partial Public Class ucPlayLite
             Throw
         End Try
     End Sub
-    Private Sub SavePlaybackFormSettings()
+    Friend Shared Sub SavePlaybackFormSettings(ByVal pPlaybackSettings As DataTable)
         Try
             Dim SQL As List(Of String) = New List(Of String)
             Dim dr As DataRow
             ' GetChanges returns Nothing when no row was added or modified. In that case no
             ' statement is built.
-            Dim dt As DataTable = PlaybackSettings.GetChanges
+            Dim dt As DataTable = pPlaybackSettings.GetChanges
 
             If Not dt Is Nothing Then
                 For Each dr In dt.Rows
@@ -484,7 +487,7 @@ Partial Public Class ucPlayLite
             ' AcceptChanges marks the rows Unchanged, so the next save does not repeat the same
             ' INSERT or UPDATE. It runs even when no statement was built. If SQLExecCmd throws,
             ' this line is skipped and the changes stay pending.
-            PlaybackSettings.AcceptChanges()
+            pPlaybackSettings.AcceptChanges()
 
         Catch ex As Exception
             Throw
@@ -498,7 +501,7 @@ Partial Public Class ucPlayLite
     Private Sub ClosingSavingPlaybackSettings()
         Try
             SynchPlaybackFormSettings()
-            SavePlaybackFormSettings()
+            SavePlaybackFormSettings(PlaybackSettings)
         Catch ex As Exception
             Throw
         End Try
@@ -519,7 +522,7 @@ Partial Public Class ucPlayLite
             LoadCountCombo()
             BindData()
             LoadPlaybackFormSettings()
-            StartSession()
+            m_lngSessionID = StartSession()
 
             tssNewDictNotification.Visible = False
             btnStop.Enabled = False

@@ -154,9 +154,12 @@ Partial Public Class ucPlayLite
 
    Private Sub cboUsers_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUsers.SelectedIndexChanged
       Try
-         If cboUsers.DataSource Is Nothing Then Exit Sub
+         If cboUsers.DataSource Is Nothing OrElse m_blnChoosingFilter Then Exit Sub
+         ' Clearing the other combos must not run their handlers, which would clear this one.
+         m_blnChoosingFilter = True
          If Not cboPatients.DataSource Is Nothing Then cboPatients.SelectedIndex = 0
          If Not cboNarrType.DataSource Is Nothing Then cboNarrType.SelectedIndex = 0
+         m_blnChoosingFilter = False
          ' When nothing is selected this gives "", which BuildFilter treats as no user condition.
          sBindingFilter.strUserName = CStrNull(cboUsers.SelectedValue, "")
          BuildFilter()
@@ -166,9 +169,12 @@ Partial Public Class ucPlayLite
    End Sub
    Private Sub cboPatients_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPatients.SelectedIndexChanged
       Try
-         If cboPatients.DataSource Is Nothing Then Exit Sub
+         If cboPatients.DataSource Is Nothing OrElse m_blnChoosingFilter Then Exit Sub
+         ' Clearing the other combos must not run their handlers, which would clear this one.
+         m_blnChoosingFilter = True
          If Not cboUsers.DataSource Is Nothing Then cboUsers.SelectedIndex = 0
          If Not cboNarrType.DataSource Is Nothing Then cboNarrType.SelectedIndex = 0
+         m_blnChoosingFilter = False
          ' 0 means no patient condition in BuildFilter.
          sBindingFilter.lngPatID = CLngNull(cboPatients.SelectedValue, 0)
          BuildFilter()
@@ -178,9 +184,12 @@ Partial Public Class ucPlayLite
    End Sub
    Private Sub cboNarrType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboNarrType.SelectedIndexChanged
       Try
-         If cboNarrType.DataSource Is Nothing Then Exit Sub
+         If cboNarrType.DataSource Is Nothing OrElse m_blnChoosingFilter Then Exit Sub
+         ' Clearing the other combos must not run their handlers, which would clear this one.
+         m_blnChoosingFilter = True
          If Not cboUsers.DataSource Is Nothing Then cboUsers.SelectedIndex = 0
          If Not cboPatients.DataSource Is Nothing Then cboPatients.SelectedIndex = 0
+         m_blnChoosingFilter = False
          sBindingFilter.strNarrType = CStrNull(cboNarrType.SelectedValue, "")
          BuildFilter()
       Catch ex As Exception
@@ -311,7 +320,7 @@ Partial Public Class ucPlayLite
                ' always adds blnDeleted=0. The audio file is deleted before EndEdit and
                ' RecordDictationChanges.
                drview("blnDeleted") = 1
-               DeleteAudioFile(FileName)
+               DeleteAudioFile(MyGlobals.Path.Audio & CStrNull(drview("strFile"), ""))
             Else
                ' On No, the pending edit is cancelled and the selection restored, and nothing is
                ' written.
@@ -333,7 +342,7 @@ Partial Public Class ucPlayLite
       End Try
    End Sub
 
-   Public Function DeleteAudioFile(ByVal pFileName As String) As Boolean
+   Public Shared Function DeleteAudioFile(ByVal pFileName As String) As Boolean
       Dim pleaseWait As frmPleaseWait
       Try
          pleaseWait = frmPleaseWait.ShowTilClosedReturnInstance("Deleting " & pFileName, 1, True)
@@ -587,7 +596,7 @@ Partial Public Class ucPlayLite
    End Sub
 
    ' Finds the PlanID given a dictation ID, a form name, and a narrative type
-   Public Function GetNarrPlanID(ByVal pDictID As Long, ByVal pForm As String, ByVal pType As String) As Long
+   Public Shared Function GetNarrPlanID(ByVal pDictID As Long, ByVal pForm As String, ByVal pType As String) As Long
       Try
          ' Get the IDs and a few other informative fields into memory
          Dim lngPlanID, lngFormID, lngTypeID As Long

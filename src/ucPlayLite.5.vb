@@ -24,7 +24,7 @@ Partial Public Class ucPlayLite
 
 #Region "Update Functions/Procs"
 
-    Private Sub UpdateDictationSesions()
+    Friend Shared Sub UpdateDictationSesions(ByVal plngSessionID As Long, ByVal plngDictID As Long, ByVal pTypeIn As TextBoxBase, ByVal plngCountType As Long, ByVal pCharsPerLine As Integer)
         Try
             Dim sSQL As String
             Dim drSession, drDict As DataRow
@@ -33,16 +33,15 @@ Partial Public Class ucPlayLite
             Dim lngDictID As Long
             Dim lngOldLineTotal, lngCurrDictLineTotal, lngNewLineTotal As Long
             Dim lngOldTotalWord, lngDictTotalWord, lngTotalWord As Long
-            ' The session row is keyed by m_lngSessionID. If the row is missing, the user is
+            ' The session row is keyed by plngSessionID. If the row is missing, the user is
             ' warned and nothing is saved.
-            dtSession = clsDataAccess.GetDT(CurrentDatabase, "SELECT * FROM tblDictation_Session WHERE autkey=" & m_lngSessionID)
+            dtSession = clsDataAccess.GetDT(CurrentDatabase, "SELECT * FROM tblDictation_Session WHERE autkey=" & plngSessionID)
             If dtSession Is Nothing OrElse dtSession.Rows.Count < 1 Then
                 MessageBox.Show("Unable to save session totals. Please restart your transcription session.", MyGlobals.Msg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            ' A dictation row must be current in DictationBinding; its strTypedIn is what the
-            ' character total subtracts.
-            lngDictID = CLngNull(CType(DictationBinding.Current, DataRowView)("lngDictID"))
+            ' The dictation plngDictID's saved strTypedIn is what the character total subtracts.
+            lngDictID = plngDictID
             dtDict = clsDataAccess.GetDT(CurrentDatabase, String.Format("SELECT * FROM tblDictation WHERE lngDictID={0}", lngDictID))
             If dtDict Is Nothing OrElse dtDict.Rows.Count < 1 Then
                 MessageBox.Show("Unable to save session totals. Please restart your transcription session.", MyGlobals.Msg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -58,23 +57,23 @@ Partial Public Class ucPlayLite
             lngDictTotalWord = 0
             lngCurrDictLineTotal = 0
             'lngCharTotal means (the old total character count) + (characters typed in this current dictation) - (characters typed in before previous save)
-            lngCharTotal = CLngNull(CLngNull(drSession.Item("lngCharTotal")) + Me.tbTypeIn.Text.Trim.Length) - CStrNull(drDict.Item("strTypedIn")).Length
+            lngCharTotal = CLngNull(CLngNull(drSession.Item("lngCharTotal")) + pTypeIn.Text.Trim.Length) - CStrNull(drDict.Item("strTypedIn")).Length
             'determine total number of lines for the dictation; this will determine total number of lines for the session
-            lngCurrDictLineTotal = CLngNull(Me.tbTypeIn.Text.Trim.Length / CharsPerLine)
+            lngCurrDictLineTotal = CLngNull(pTypeIn.Text.Trim.Length / pCharsPerLine)
             ' Line and word totals for this dictation are added onto the session's stored totals.
             lngOldLineTotal = CLngNull(drSession.Item("lngTotalLine"))
             lngNewLineTotal = lngOldLineTotal + lngCurrDictLineTotal
-            lngDictTotalWord = GetWordCount()
+            lngDictTotalWord = GetWordCount(pTypeIn)
             lngOldTotalWord = CLngNull(drSession.Item("lngTotalWord"))
             lngTotalWord = lngOldTotalWord + lngDictTotalWord
             ' All values except the end time are numbers and are concatenated unquoted. The
             ' closing quote after the end time ends the literal before WHERE.
             sSQL = "UPDATE tblDictation_Session SET lngCharTotal=" & CStr(lngCharTotal) & _
-                ",lngCountType=" & Me.cboCountType.SelectedIndex & _
+                ",lngCountType=" & plngCountType & _
                 ",lngTotalLine=" & CStr(lngNewLineTotal) & _
                 ",lngTotalWord=" & CStr(lngTotalWord) & _
                 ",dteEndTime='" & SysNow() & _
-                "'WHERE autkey=" & m_lngSessionID
+                "'WHERE autkey=" & plngSessionID
             clsDataAccess.SQLExecCmd(CurrentDatabase, sSQL)
 
             DestroyDataTable(dtSession)
@@ -92,7 +91,7 @@ Partial Public Class ucPlayLite
     ''' dictation is still untranscribed. A plan with no such rows at all also counts as finished.
     ''' p_Archived switches the query to the _Archived detail table.
     ''' </summary>
-    Private Sub UpdateNarrativeTranscriptionFinished(ByVal plngPlanID As Long, Optional ByVal p_Archived As Boolean = False)
+    Friend Shared Sub UpdateNarrativeTranscriptionFinished(ByVal plngPlanID As Long, Optional ByVal p_Archived As Boolean = False)
 
         Try
             Dim strSQL As String
@@ -125,28 +124,28 @@ Partial Public Class ucPlayLite
         End Try
     End Sub
 
-    Private Function GetWordCount() As Long
+    Friend Shared Function GetWordCount(ByVal pTypeIn As TextBoxBase) As Long
         Try
             ' This counts runs of non-whitespace. "Patient is stable." gives 3, and empty text
             ' gives 0.
-            Dim collection As MatchCollection = Regex.Matches(Me.tbTypeIn.Text, "[\S]+")
+            Dim collection As MatchCollection = Regex.Matches(pTypeIn.Text, "[\S]+")
             Return collection.Count
         Catch ex As Exception
             Throw
         End Try
     End Function
 
-    Private Function GetLineCount() As Long
+    Friend Shared Function GetLineCount(ByVal pTypeIn As TextBoxBase, ByVal pCharsPerLine As Integer) As Long
         Try
             Dim lngTotalLine As Integer = 0
             ' Math.Round rounds halves to even. For example, if CharsPerLine were 65, 162
             ' characters give 2.49, which rounds to 2.
-            lngTotalLine = CIntNull(Math.Round(Me.tbTypeIn.Text.Trim.Length / CharsPerLine))
+            lngTotalLine = CIntNull(Math.Round(pTypeIn.Text.Trim.Length / pCharsPerLine))
             If lngTotalLine <= 0 Then
                 Return 0
             End If
             Dim lngTotalBlankLines As Integer = 0
-            For Each l As String In Me.tbTypeIn.Lines
+            For Each l As String In pTypeIn.Lines
                 If l = "" Then lngTotalBlankLines += 1
             Next
             ' One line is subtracted, plus one for each line that is exactly empty. Lines holding
@@ -168,10 +167,10 @@ Partial Public Class ucPlayLite
             Dim drv As DataRowView = CType(DictationBinding.Current, DataRowView)
 
             ' The session totals subtract the text saved before, so they are updated first.
-            UpdateDictationSesions()
+            UpdateDictationSesions(m_lngSessionID, CLngNull(drv("lngDictID")), tbTypeIn, cboCountType.SelectedIndex, CharsPerLine)
 
-            m_lngWordCount = GetWordCount()
-            m_lngLineCount = GetLineCount()
+            m_lngWordCount = GetWordCount(tbTypeIn)
+            m_lngLineCount = GetLineCount(tbTypeIn, CharsPerLine)
             drv("lngWordCount") = m_lngWordCount
             drv("lngLineCount") = m_lngLineCount
             If pSubmit Then drv("blnTranscribed") = 1
@@ -192,9 +191,9 @@ Partial Public Class ucPlayLite
     ''' <summary>
     ''' Writes the changed dictation rows (typed text, counts, transcribed, deleted) to tblDictation.
     ''' </summary>
-    Private Sub RecordDictationChanges()
+    Friend Shared Sub RecordDictationChanges()
         Try
-            Dim dt As DataTable = DictationTable.GetChanges(DataRowState.Modified)
+            Dim dt As DataTable = clsZalravio.DictationTable.GetChanges(DataRowState.Modified)
             If dt Is Nothing Then Exit Sub
 
             For Each dr As DataRow In dt.Rows
@@ -203,7 +202,7 @@ Partial Public Class ucPlayLite
                     New Dictionary(Of String, Object) From {{"@text", CStrNull(dr("strTypedIn"))}, {"@words", CLngNull(dr("lngWordCount"))}, {"@lines", CLngNull(dr("lngLineCount"))}, _
                                                             {"@transcribed", CBit(dr("blnTranscribed"))}, {"@deleted", CBit(dr("blnDeleted"))}, {"@id", CLngNull(dr("lngDictID"))}})
             Next
-            DictationTable.AcceptChanges()
+            clsZalravio.DictationTable.AcceptChanges()
 
         Catch ex As Exception
             Throw
@@ -211,17 +210,17 @@ Partial Public Class ucPlayLite
     End Sub
 
     ''' <summary>
-    ''' Starts the transcription session row whose totals each save updates.
+    ''' Starts the transcription session row whose totals each save updates, and returns its autkey.
     ''' </summary>
-    Private Sub StartSession()
+    Friend Shared Function StartSession() As Long
         Try
-            m_lngSessionID = GetFieldValue(Of Long)("autkey", CurrentDatabase, _
+            Return GetFieldValue(Of Long)("autkey", CurrentDatabase, _
                 "INSERT INTO tblDictation_Session (strUserName, dteStartTime, dteEndTime) VALUES (@user, @start, @start) RETURNING autkey", _
                 New Dictionary(Of String, Object) From {{"@user", MyGlobals.Username}, {"@start", SysNow()}})
         Catch ex As Exception
             Throw
         End Try
-    End Sub
+    End Function
 
     Private Sub UpdatePlayPauseButton()
         Try
@@ -257,8 +256,8 @@ Partial Public Class ucPlayLite
 
             Dim drv As DataRowView = DictationBinding.Current
 
-            Dim intLineCount As Long = GetLineCount()
-            Dim intWordCount As Long = GetWordCount()
+            Dim intLineCount As Long = GetLineCount(tbTypeIn, CharsPerLine)
+            Dim intWordCount As Long = GetWordCount(tbTypeIn)
 
             With drv
                 .Item("lngLineCount") = intLineCount
@@ -315,21 +314,13 @@ Partial Public Class ucPlayLite
 
 #Region "Functions/Procedures"
     ''' <summary>
-    ''' Merges the fresh query results into the cached tables in place. Existing rows are updated
-    ''' and new rows are appended. For users and patients, rows missing from the query are also
-    ''' removed; dictations are never removed here. Afterwards the previous filter and grid
-    ''' selection are restored. It returns True or throws.
+    ''' Merges the fresh query results into the cached tables in place: the dictations, and the
+    ''' users and patients of pDataSet. Existing rows are updated and new rows are appended. For
+    ''' users and patients, rows missing from the query are also removed; dictations are never
+    ''' removed here.
     ''' </summary>
-    Private Function RefreshData() As Boolean
+    Friend Shared Sub RefreshTables(ByVal pDataSet As DataSet)
         Try
-
-            ' These are captured before the tables change so the same filter and combo position
-            ' can be reselected at the end.
-            Dim intTypeFilter As Integer = GetCurrentTypeFilter()
-            Dim intCurrentIndex As Integer = GetCurrentTypeSelectedIndex(intTypeFilter)
-
-            Dim intLastSelectedRowIndex As Integer = 0
-            If dgvTrans.RowCount > 0 Then intLastSelectedRowIndex = dgvTrans.SelectedIndex
 
             ' The progress form is created with 25 steps, and PerformStep advances it through the
             ' three table merges.
@@ -407,10 +398,10 @@ Partial Public Class ucPlayLite
             ppw.PerformStep()
             ppw.PerformStep()
 
-            If Not _ds Is Nothing Then
+            If Not pDataSet Is Nothing Then
 
                 'users
-                If _ds.Tables.Contains(TNAME_USERS) Then
+                If pDataSet.Tables.Contains(TNAME_USERS) Then
 
                     ppw.PerformStep()
                     Dim dtNew As DataTable = clsDataAccess.GetDT(CurrentDatabase, DictationUsersSQLString())
@@ -420,7 +411,7 @@ Partial Public Class ucPlayLite
 
                     ppw.PerformStep()
                     'get new ids
-                    For Each drOrig As DataRow In _ds.Tables(TNAME_USERS).Rows
+                    For Each drOrig As DataRow In pDataSet.Tables(TNAME_USERS).Rows
                         ' Quotes are doubled for the filter-expression literal, e.g. O'Brien
                         ' becomes O''Brien.
                         lstOriginal.Add(CStrNull(drOrig.Item("sUserName"), "").Replace("'", "''"))
@@ -432,7 +423,7 @@ Partial Public Class ucPlayLite
 
                     For Each drExisting As DataRow In drsExisting
 
-                        Dim drOld As DataRow = _ds.Tables(TNAME_USERS).Select(String.Format("sUserName='{0}'", CStrNull(drExisting.Item("sUserName"), "").Replace("'", "''")))(0)
+                        Dim drOld As DataRow = pDataSet.Tables(TNAME_USERS).Select(String.Format("sUserName='{0}'", CStrNull(drExisting.Item("sUserName"), "").Replace("'", "''")))(0)
                         If CStrNull(drOld.Item("sUserName"), "") = CStrNull(drExisting.Item("sUserName"), "") Then
 
                             For intIdx As Integer = 0 To drOld.Table.Columns.Count - 1
@@ -452,10 +443,10 @@ Partial Public Class ucPlayLite
                     Dim drsNew As DataRow() = dtNew.Select("sUserName NOT IN ('" & Join(lstOriginal.ToArray(), "','") & "')")
 
                     For Each drNew As DataRow In drsNew
-                        _ds.Tables(TNAME_USERS).Rows.Add(clsSharedMethod.createRowClone(drNew, _ds.Tables(TNAME_USERS).NewRow))
+                        pDataSet.Tables(TNAME_USERS).Rows.Add(clsSharedMethod.createRowClone(drNew, pDataSet.Tables(TNAME_USERS).NewRow))
                         drNew.AcceptChanges()
                     Next
-                    _ds.Tables(TNAME_USERS).AcceptChanges()
+                    pDataSet.Tables(TNAME_USERS).AcceptChanges()
                     ppw.PerformStep()
 
                     'get new ids
@@ -465,7 +456,7 @@ Partial Public Class ucPlayLite
                     ppw.PerformStep()
 
                     'delete removed ids
-                    drsNew = _ds.Tables(TNAME_USERS).Select("sUserName NOT IN ('" & Join(lstNew.ToArray(), "','") & "')")
+                    drsNew = pDataSet.Tables(TNAME_USERS).Select("sUserName NOT IN ('" & Join(lstNew.ToArray(), "','") & "')")
                     For Each drDelete As DataRow In drsNew
                         drDelete.Delete()
                         drDelete.AcceptChanges()
@@ -476,7 +467,7 @@ Partial Public Class ucPlayLite
                 End If
 
                 ppw.PerformStep()
-                If _ds.Tables.Contains(TNAME_PATIENTS) Then
+                If pDataSet.Tables.Contains(TNAME_PATIENTS) Then
 
                     ppw.PerformStep()
                     Dim dtNew As DataTable = clsDataAccess.GetDT(CurrentDatabase, DictationPatientsSQLString())
@@ -488,7 +479,7 @@ Partial Public Class ucPlayLite
 
                     ppw.PerformStep()
                     'get new ids
-                    For Each drOrig As DataRow In _ds.Tables(TNAME_PATIENTS).Rows
+                    For Each drOrig As DataRow In pDataSet.Tables(TNAME_PATIENTS).Rows
                         lstOriginal.Add(CStrNull(drOrig.Item("autkey"), ""))
                     Next
                     ppw.PerformStep()
@@ -497,7 +488,7 @@ Partial Public Class ucPlayLite
 
                     For Each drExisting As DataRow In drsExisting
 
-                        Dim drOld As DataRow = _ds.Tables(TNAME_PATIENTS).Select(String.Format("autkey={0}", CIntNull(drExisting.Item("autkey"), 0)))(0)
+                        Dim drOld As DataRow = pDataSet.Tables(TNAME_PATIENTS).Select(String.Format("autkey={0}", CIntNull(drExisting.Item("autkey"), 0)))(0)
                         If CStrNull(drOld.Item("autkey"), "") = CStrNull(drExisting.Item("autkey"), "") Then
 
                             For intIdx As Integer = 0 To drOld.Table.Columns.Count - 1
@@ -518,10 +509,10 @@ Partial Public Class ucPlayLite
                     Dim drsNew As DataRow() = dtNew.Select("autkey NOT IN (" & Join(lstOriginal.ToArray(), ",") & ")")
 
                     For Each drNew As DataRow In drsNew
-                        _ds.Tables(TNAME_PATIENTS).Rows.Add(clsSharedMethod.createRowClone(drNew, _ds.Tables(TNAME_PATIENTS).NewRow))
+                        pDataSet.Tables(TNAME_PATIENTS).Rows.Add(clsSharedMethod.createRowClone(drNew, pDataSet.Tables(TNAME_PATIENTS).NewRow))
                         drNew.AcceptChanges()
                     Next
-                    _ds.Tables(TNAME_PATIENTS).AcceptChanges()
+                    pDataSet.Tables(TNAME_PATIENTS).AcceptChanges()
                     ppw.PerformStep()
 
                     'get new ids
@@ -531,12 +522,12 @@ Partial Public Class ucPlayLite
                     ppw.PerformStep()
 
                     'delete removed ids
-                    drsNew = _ds.Tables(TNAME_PATIENTS).Select("autkey NOT IN (" & Join(lstNew.ToArray(), ",") & ")")
+                    drsNew = pDataSet.Tables(TNAME_PATIENTS).Select("autkey NOT IN (" & Join(lstNew.ToArray(), ",") & ")")
                     For Each drDelete As DataRow In drsNew
                         drDelete.Delete()
                         drDelete.AcceptChanges()
                     Next
-                    _ds.Tables(TNAME_PATIENTS).AcceptChanges()
+                    pDataSet.Tables(TNAME_PATIENTS).AcceptChanges()
                     ppw.PerformStep()
 
                 End If
@@ -544,6 +535,28 @@ Partial Public Class ucPlayLite
             End If
 
             ppw.CloseMe()
+
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Merges the fresh query results into the cached tables (RefreshTables). Afterwards the
+    ''' previous filter and grid selection are restored. It returns True or throws.
+    ''' </summary>
+    Private Function RefreshData() As Boolean
+        Try
+
+            ' These are captured before the tables change so the same filter and combo position
+            ' can be reselected at the end.
+            Dim intTypeFilter As Integer = GetCurrentTypeFilter()
+            Dim intCurrentIndex As Integer = GetCurrentTypeSelectedIndex(intTypeFilter)
+
+            Dim intLastSelectedRowIndex As Integer = 0
+            If dgvTrans.RowCount > 0 Then intLastSelectedRowIndex = dgvTrans.SelectedIndex
+
+            RefreshTables(_ds)
 
             ' Setting the radio button first, then the combo index, reapplies the filter captured
             ' before the refresh.

@@ -19,7 +19,7 @@ Partial Public Class ucPlayLite
     End Structure
 
 
-    Private Function ReadPreviousSaveCount(ByVal plngDictID As Long, ByVal peCount As clsZalravio.eCountType) As Long
+    Friend Shared Function ReadPreviousSaveCount(ByVal plngDictID As Long, ByVal peCount As clsZalravio.eCountType) As Long
         Try
 
             Dim lngCount As Long = 0
@@ -41,9 +41,9 @@ Partial Public Class ucPlayLite
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.Click
         Try
 
-            ' The three items are built once and reused on every click. Adding them to the new
-            ' strip moves them off the previous one, because a ToolStripItem has only one owner.
-            If m_menuItems Is Nothing Then LoadSettingsContextMenuItems()
+            ' The three items are built anew on every click: an item moved from the previous strip
+            ' to the new one shows blank under Mono.
+            LoadSettingsContextMenuItems()
 
             Dim mnuSettings As New ContextMenuStrip
             Dim loc As New Point((lblMnuUtil.Location.X) - 10, lblMnuUtil.Location.Y + 12)
@@ -78,7 +78,7 @@ Partial Public Class ucPlayLite
         End Try
     End Sub
 
-    Private Sub OnDownloadAllAudio(ByVal sender As System.Object, ByVal e As EventArgs)
+    Friend Shared Sub OnDownloadAllAudio(ByVal sender As System.Object, ByVal e As EventArgs)
         Try
             Dim lngFiles As Long = 0
 

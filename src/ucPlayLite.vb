@@ -106,6 +106,7 @@ Partial Public Class ucPlayLite
     Private _bs As BindingSource
 
     Private m_blnLoading As Boolean = True
+    Private m_blnChoosingFilter As Boolean
 
     Private m_TypeFilter As Integer
     Private m_PlaybackSpeed As Integer

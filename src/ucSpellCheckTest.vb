@@ -25,24 +25,28 @@ Public Class ucSpellCheckTest
     End Sub
 
     Private Sub ucSpellCheckTest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        rtb.SpellCheck = False
+        dctCorrect = LoadDictionaries(AxWSpell1)
+    End Sub
+
+    ''' <summary>
+    ''' Gives pSpell the dictionary files named in the user's INI section zalravio_spell and returns
+    ''' the entries of the correction lists among them. ucPlay loads its spell checking with it too.
+    ''' </summary>
+    Friend Shared Function LoadDictionaries(ByVal pSpell As AxWSPELLLib.AxWSpell) As Dictionary(Of String, String)
         ' Comma-separated lists; the defaults hold no backslash, so they give no correction
         ' entries.
         Dim sMainDictionary As String = ReadUserIniValue("zalravio_spell", "maindictionary", "ssceam.tlx,ssceam2.clx", False)
         Dim sUserDictionary As String = ReadUserIniValue("zalravio_spell", "userdictionary", "userdic.tlx", False)
-        rtb.SpellCheck = False
-        With AxWSpell1
+        With pSpell
             .UserDictionaryFiles = sUserDictionary
             .MainDictionaryFiles = sMainDictionary
         End With
-        ' Must follow the assignments above; it reads the lists back from AxWSpell1.
-        LoadDictionaries()
-    End Sub
+        ' The lists are read back from pSpell, after the assignments above.
+        Dim sMainDic() As String = pSpell.MainDictionaryFiles.Split(",")
+        Dim sUserDic() As String = pSpell.UserDictionaryFiles.Split(",")
 
-    Private Sub LoadDictionaries()
-        Dim sMainDic() As String = Me.AxWSpell1.MainDictionaryFiles.Split(",")
-        Dim sUserDic() As String = Me.AxWSpell1.UserDictionaryFiles.Split(",")
-
-        dctCorrect = New Dictionary(Of String, String)
+        Dim dctCorrect As New Dictionary(Of String, String)
 
         For Each f As String In sUserDic
             ' Only user files named with a path and containing "correct" are read as correction
@@ -59,11 +63,10 @@ Public Class ucSpellCheckTest
                 Next
             End If
         Next
-    End Sub
+        Return dctCorrect
+    End Function
 
     Private Sub rtb_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles rtb.KeyUp
-
-        Dim nDeltaCarat As Integer = 0
 
         If e.KeyCode = Keys.F7 And e.Control = True Then
             AxWSpell1.TextControlHWnd = rtb.Handle.ToInt32 'HWnd of Rich text control
@@ -74,49 +77,68 @@ Public Class ucSpellCheckTest
 
         ElseIf e.KeyCode = Keys.Space Or e.KeyCode = Keys.Enter Then
 
-            Dim sWord As String = GetWordToEvaluate()
-
-            ' Case-sensitive: "Teh" misses a "teh" entry.
-            If dctCorrect.ContainsKey(sWord.TrimEnd.TrimStart) Then
-                Dim sPre As String = ""
-                Dim sPost As String = ""
-
-
-                ' At the text start sWord has no leading separator and everything goes to sPost;
-                ' otherwise the split lands on that separator, e.g. index 2.
-                If (m_caretPos - (sWord.Length)) <= 0 Then
-                    sPre = ""
-                    sPost = rtb.Text
-                Else
-                    sPre = rtb.Text.Substring(0, m_caretPos - (sWord.Length - 1))
-                    sPost = rtb.Text.Substring(m_caretPos - (sWord.Length - 1))
-                End If
-
-                ' Read after the key is inserted, before rtb.Text changes; 7 in "hi teh ".
-                m_caretPos = rtb.SelectionStart
-
-                Dim sNew As String = dctCorrect.Item(sWord.TrimEnd.TrimStart)
-
-                ' E.g. "dont" to "don't" gives 1; only a positive change shifts the caret.
-                nDeltaCarat -= sWord.TrimEnd.TrimStart.Length
-                nDeltaCarat += sNew.TrimEnd.TrimStart.Length
-
-                sPost = sPost.Replace(sWord.TrimEnd.TrimStart, sNew)
-                rtb.Text = String.Format("{0}{1}", sPre, sPost)
-
-
-            End If
-            ' After the correction, so the lookup sees the word as typed; the caret is set last
-            ' since both may reassign rtb.Text.
-            Me.ApplyCapitalizationRule()
+            Dim nCaret As Integer = 0
+            Dim sText As String = CorrectTypedText(rtb.Text, m_caretPos, rtb.SelectionStart, dctCorrect, True, nCaret)
+            If sText <> rtb.Text Then rtb.Text = sText
 
             'reposition carat
-            rtb.Select(CIntNull(IIf(nDeltaCarat > 0, m_caretPos + nDeltaCarat, m_caretPos + 1), 0), 0)
+            rtb.Select(nCaret, 0)
 
         End If
 
 
     End Sub
+
+    ''' <summary>
+    ''' What space or Enter does to the typed text pText: pCaretPos is the caret when the key went
+    ''' down (the end of the typed word), pSelectionStart the caret after the key went in. The word is
+    ''' replaced from pCorrections and, with pCapitalize, sentence starts are capitalised. Returns the
+    ''' new text, and in pNewCaret where the caret goes. ucPlay corrects its transcription with it.
+    ''' </summary>
+    Friend Shared Function CorrectTypedText(ByVal pText As String, ByVal pCaretPos As Integer, ByVal pSelectionStart As Integer, ByVal pCorrections As Dictionary(Of String, String), ByVal pCapitalize As Boolean, ByRef pNewCaret As Integer) As String
+
+        Dim nDeltaCarat As Integer = 0
+        Dim sText As String = pText
+
+        Dim sWord As String = GetWordToEvaluate(sText, pCaretPos)
+
+        ' Case-sensitive: "Teh" misses a "teh" entry.
+        If pCorrections.ContainsKey(sWord.TrimEnd.TrimStart) Then
+            Dim sPre As String = ""
+            Dim sPost As String = ""
+
+
+            ' At the text start sWord has no leading separator and everything goes to sPost;
+            ' otherwise the split lands on that separator, e.g. index 2.
+            If (pCaretPos - (sWord.Length)) <= 0 Then
+                sPre = ""
+                sPost = sText
+            Else
+                sPre = sText.Substring(0, pCaretPos - (sWord.Length - 1))
+                sPost = sText.Substring(pCaretPos - (sWord.Length - 1))
+            End If
+
+            ' Read after the key is inserted, before the text changes; 7 in "hi teh ".
+            pCaretPos = pSelectionStart
+
+            Dim sNew As String = pCorrections.Item(sWord.TrimEnd.TrimStart)
+
+            ' E.g. "dont" to "don't" gives 1; only a positive change shifts the caret.
+            nDeltaCarat -= sWord.TrimEnd.TrimStart.Length
+            nDeltaCarat += sNew.TrimEnd.TrimStart.Length
+
+            sPost = sPost.Replace(sWord.TrimEnd.TrimStart, sNew)
+            sText = String.Format("{0}{1}", sPre, sPost)
+
+
+        End If
+        ' After the correction, so the lookup sees the word as typed; the caret is set last
+        ' since both may change the text.
+        If pCapitalize Then sText = ApplyCapitalizationRule(sText)
+
+        pNewCaret = CIntNull(IIf(nDeltaCarat > 0, pCaretPos + nDeltaCarat, pCaretPos + 1), 0)
+        Return sText
+    End Function
 
 
     ''' <summary>
@@ -124,14 +146,21 @@ Public Class ucSpellCheckTest
     ''' teh " at 6, but "teh" at text start, so callers trim.
     ''' </summary>
     Public Function GetWordToEvaluate() As String
+        Return GetWordToEvaluate(rtb.Text, m_caretPos)
+    End Function
+
+    ''' <summary>
+    ''' The span of pText from the previous space, CR or LF through pCaretPos, as above.
+    ''' </summary>
+    Friend Shared Function GetWordToEvaluate(ByVal pText As String, ByVal pCaretPos As Integer) As String
         Try
-            Dim nChar As Integer = m_caretPos
+            Dim nChar As Integer = pCaretPos
             Dim bln As Boolean = False
             Dim str As String = ""
 
             Do Until bln = True
-                If nChar < m_caretPos Then
-                    If nChar <= 0 OrElse rtb.Text.Chars(nChar) = " " OrElse rtb.Text.Chars(nChar) = ControlChars.Lf OrElse rtb.Text.Chars(nChar) = ControlChars.Cr Then
+                If nChar < pCaretPos Then
+                    If nChar <= 0 OrElse pText.Chars(nChar) = " " OrElse pText.Chars(nChar) = ControlChars.Lf OrElse pText.Chars(nChar) = ControlChars.Cr Then
                         bln = True
                     End If
 
@@ -140,7 +169,7 @@ Public Class ucSpellCheckTest
             Loop
 
             If nChar <= -1 Then nChar = 0
-            str = rtb.Text.Substring(CIntNull(IIf(nChar = 0, nChar, nChar + 1), 0), m_caretPos - nChar)
+            str = pText.Substring(CIntNull(IIf(nChar = 0, nChar, nChar + 1), 0), pCaretPos - nChar)
 
             Return str
         Catch ex As Exception
@@ -155,12 +184,12 @@ Public Class ucSpellCheckTest
     ''' capitals and digits included, clears the flag; blanks and the codes in the closing list keep
     ''' it.
     ''' </summary>
-    Private Sub ApplyCapitalizationRule()
+    Friend Shared Function ApplyCapitalizationRule(ByVal pText As String) As String
         Try
             Dim caretIdx As Integer = 0
             Dim capFlag As Boolean = True
             Dim char_Renamed As Char = Nothing
-            Dim modText As String = rtb.Text
+            Dim modText As String = pText
             Dim suspendLabel As String = ""
             caretIdx = 0
             For caretIdx = 0 To Len(modText) - 1
@@ -207,14 +236,14 @@ Public Class ucSpellCheckTest
                 End Select
             Next
             If suspendLabel <> "" Then
-                rtb.Text = suspendLabel
-                rtb.Select(m_caretPos + 1, 0)
+                Return suspendLabel
             End If
+            Return modText
         Catch ex As Exception
             Throw ex
         End Try
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Function to capitalize the first char of string
