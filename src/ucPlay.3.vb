@@ -316,7 +316,8 @@ Partial Public Class ucPlay
             ' row is read again, so that Exit updates that row rather than adding another.
             If _ds.Tables.Contains(TNAME_SETTINGS) Then _ds.Tables.Remove(TNAME_SETTINGS)
 
-            tbarSpeed.Value = CIntNull(IIf(m_strctSettings.lngPlaybackSpeed = 0, 1, m_strctSettings.lngPlaybackSpeed))
+            ' The dialog has no speed: a speed of 0 leaves the bar as it is.
+            If m_strctSettings.lngPlaybackSpeed > 0 Then tbarSpeed.Value = CIntNull(m_strctSettings.lngPlaybackSpeed)
 
             m_FontName = CStrNull(IIf(m_strctSettings.strFontName <> "", m_strctSettings.strFontName, "MS Sans Serif"))
             m_FontSize = CIntNull(IIf(m_strctSettings.intFontSize <> 0, m_strctSettings.intFontSize, 8))
@@ -355,7 +356,7 @@ Partial Public Class ucPlay
                 .Item("blnRWOnPause") = CBit(m_RewindOnPause)
                 .Item("lngRWOnPauseInterval") = CLngNull(m_RewindOnPauseInterval)
                 .Item("lngFilterType") = CLngNull(m_TypeFilter)
-                .Item("lngPlaybackSpeed") = CLngNull(m_PlaybackSpeed)
+                .Item("lngPlaybackSpeed") = CLngNull(tbarSpeed.Value)
                 .Item("strFontName") = CStrNull(m_FontName)
                 .Item("blnBold") = CBit(m_FontBold)
                 .Item("blnItalic") = CBit(m_FontItalic)

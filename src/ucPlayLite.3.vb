@@ -370,7 +370,8 @@ Partial Public Class ucPlayLite
             ' row is read again, so that Exit updates that row rather than adding another.
             If _ds.Tables.Contains(TNAME_SETTINGS) Then _ds.Tables.Remove(TNAME_SETTINGS)
 
-            tbarSpeed.Value = clsSharedMethod.CIntNull(IIf(m_strctSettings.lngPlaybackSpeed = 0, 1, m_strctSettings.lngPlaybackSpeed))
+            ' The dialog has no speed: a speed of 0 leaves the bar as it is.
+            If m_strctSettings.lngPlaybackSpeed > 0 Then tbarSpeed.Value = clsSharedMethod.CIntNull(m_strctSettings.lngPlaybackSpeed)
 
             m_FontName = clsSharedMethod.CStrNull(IIf(m_strctSettings.strFontName <> "", m_strctSettings.strFontName, "MS Sans Serif"))
             m_FontSize = clsSharedMethod.CIntNull(IIf(m_strctSettings.intFontSize <> 0, m_strctSettings.intFontSize, 8))
@@ -412,7 +413,7 @@ Partial Public Class ucPlayLite
                     .Item("blnRWOnPause") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_RewindOnPause))
                     .Item("lngRWOnPauseInterval") = clsSharedMethod.CLngNull(m_RewindOnPauseInterval)
                     .Item("lngFilterType") = clsSharedMethod.CLngNull(m_TypeFilter)
-                    .Item("lngPlaybackSpeed") = clsSharedMethod.CLngNull(m_PlaybackSpeed)
+                    .Item("lngPlaybackSpeed") = clsSharedMethod.CLngNull(tbarSpeed.Value)
                     .Item("strFontName") = clsSharedMethod.CStrNull(m_FontName)
                     .Item("blnBold") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_FontBold))
                     .Item("blnItalic") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_FontItalic))
