@@ -43,8 +43,22 @@ psql_db() {
     PGOPTIONS="-c client_min_messages=warning" "$PGBIN/psql" -h 127.0.0.1 -p "$PORT" -U "$DBUSER" -X -q -v ON_ERROR_STOP=1 "$@"
 }
 
+# A server killed without stopping leaves its pid and socket lock files behind, and the PID they
+# name may belong to another process by now: pg_ctl then takes it for the server and can't stop it.
+drop_stale_locks() {
+    local f pid
+    for f in "$DATA/postmaster.pid" "$PGDIR"/.s.PGSQL.*.lock; do
+        [ -f "$f" ] || continue
+        pid="$(head -n 1 "$f")"
+        if ! { tr '\0' ' ' < "/proc/$pid/cmdline"; } 2>/dev/null | grep -qF -- "-D $DATA"; then
+            rm -f "$f" "${f%.lock}"
+        fi
+    done
+}
+
 start() {
     mkdir -p "$PGDIR"
+    drop_stale_locks
     [ "$(id -u)" = 0 ] && chown postgres: "$PGDIR"
     if [ ! -s "$DATA/PG_VERSION" ]; then
         as_pg "$PGBIN/initdb" -D "$DATA" -U "$DBUSER" --auth=trust --encoding=UTF8 --locale=C >/dev/null
