@@ -173,8 +173,6 @@ Namespace AxWMPLib
         Private m_url As String = ""
         Private m_state As WMPLib.WMPPlayState = WMPLib.WMPPlayState.wmppsUndefined
         Private m_rate As Double = 1
-        Private m_enableContextMenu As Boolean = True
-        Private m_ocxState As AxHost.State
 
         ' While playing, the position is m_basePosition plus the clock time since m_clock was
         ' restarted, times the rate.
@@ -238,24 +236,10 @@ Namespace AxWMPLib
             End Set
         End Property
 
-        Public Property enableContextMenu() As Boolean
-            Get
-                Return m_enableContextMenu
-            End Get
-            Set(ByVal value As Boolean)
-                m_enableContextMenu = value
-            End Set
-        End Property
+        Public Property enableContextMenu As Boolean = True
 
         ' Kept only because the designer assigns it (usually Nothing); it is not used.
-        Public Property OcxState() As AxHost.State
-            Get
-                Return m_ocxState
-            End Get
-            Set(ByVal value As AxHost.State)
-                m_ocxState = value
-            End Set
-        End Property
+        Public Property OcxState As AxHost.State
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub

@@ -12,9 +12,6 @@ Namespace AxWSPELLLib
 
         Private m_mainDictionaryFiles As String = ""
         Private m_userDictionaryFiles As String = ""
-        Private m_textControlHWnd As Integer = 0
-        Private m_showDialog As Boolean = False
-        Private m_ocxState As AxHost.State
 
         ' Comma-separated file names, e.g. "main.tlx,extra.clx".
         Public Property MainDictionaryFiles() As String
@@ -39,34 +36,13 @@ Namespace AxWSPELLLib
         End Property
 
         ' The handle of the text control that Start checks.
-        Public Property TextControlHWnd() As Integer
-            Get
-                Return m_textControlHWnd
-            End Get
-            Set(ByVal value As Integer)
-                m_textControlHWnd = value
-            End Set
-        End Property
+        Public Property TextControlHWnd As Integer
 
         ' When True, Start shows the result in a modal dialog.
-        Public Property ShowDialog() As Boolean
-            Get
-                Return m_showDialog
-            End Get
-            Set(ByVal value As Boolean)
-                m_showDialog = value
-            End Set
-        End Property
+        Public Property ShowDialog As Boolean
 
         ' Kept only because the designer assigns it (usually Nothing); it is not used.
-        Public Property OcxState() As AxHost.State
-            Get
-                Return m_ocxState
-            End Get
-            Set(ByVal value As AxHost.State)
-                m_ocxState = value
-            End Set
-        End Property
+        Public Property OcxState As AxHost.State
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub
@@ -80,7 +56,7 @@ Namespace AxWSPELLLib
         ''' </summary>
         Public Sub Start()
             Dim words As List(Of String) = MisspeltWords()
-            If Not m_showDialog Then Exit Sub
+            If Not ShowDialog Then Exit Sub
 
             Dim owner As Form = Nothing
             Dim txt As Control = TextControl()
@@ -167,8 +143,8 @@ Namespace AxWSPELLLib
 
         ' The control whose handle is TextControlHWnd, or Nothing.
         Private Function TextControl() As Control
-            If m_textControlHWnd = 0 Then Return Nothing
-            Return Control.FromHandle(New IntPtr(m_textControlHWnd))
+            If TextControlHWnd = 0 Then Return Nothing
+            Return Control.FromHandle(New IntPtr(TextControlHWnd))
         End Function
 
         ' Every word of the main and user dictionary files that exist; unreadable files are
