@@ -168,8 +168,8 @@ Public Class ucSpellCheckTest
                 nChar -= 1
             Loop
 
-            If nChar <= -1 Then nChar = 0
-            str = pText.Substring(CIntNull(IIf(nChar = 0, nChar, nChar + 1), 0), pCaretPos - nChar)
+            If nChar < -1 Then nChar = -1
+            str = pText.Substring(nChar + 1, pCaretPos - Math.Max(nChar, 0))
 
             Return str
         Catch ex As Exception

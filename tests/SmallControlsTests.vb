@@ -20,7 +20,8 @@ Public Class SmallControlsTests
         Assert.Empty(cancelled)
     End Sub
 
-    ' Job 16: tests/data/correct.tlx corrects "teh" and "dont"; tests/data/words.tlx lacks "pateint".
+    ' Job 16: tests/data/correct.tlx corrects "teh" and "dont", also after a one-letter first word;
+    ' tests/data/words.tlx lacks "pateint".
     <Fact>
     Public Sub SpellCheckTest_corrects_listed_words_on_space_and_Enter_capitalises_sentences_checks_on_CtrlF7_and_exits()
         Ui.Run(Sub()
@@ -28,6 +29,9 @@ Public Class SmallControlsTests
                    Dim rtb As TextBoxBase = Nothing
                    Assert.True(Ui.Open(uc, Sub(f)
                                                rtb = Ctl(Of TextBoxBase)(uc, "rtb")
+                                               TypeText(rtb, "a dont ")
+                                               Assert.Equal("A don't ", rtb.Text)
+                                               rtb.Clear()
                                                TypeText(rtb, "teh pateint is stable. he dont" & vbLf)
                                                Assert.Equal("The pateint is stable. He don't" & vbLf, rtb.Text)
                                                Dialogs.Answer(Sub(d) Dialogs.Press(d, "OK"))
