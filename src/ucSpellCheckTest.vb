@@ -118,16 +118,17 @@ Public Class ucSpellCheckTest
                 sPost = sText.Substring(pCaretPos - (sWord.Length - 1))
             End If
 
-            ' Read after the key is inserted, before the text changes; 7 in "hi teh ".
-            pCaretPos = pSelectionStart
+            ' Read after the key is inserted, before the text changes, less the key; 6 in "hi teh ".
+            pCaretPos = pSelectionStart - 1
 
             Dim sNew As String = pCorrections.Item(sWord.TrimEnd.TrimStart)
 
-            ' E.g. "dont" to "don't" gives 1; only a positive change shifts the caret.
+            ' E.g. "dont" to "don't" gives 1, and the caret moves by it.
             nDeltaCarat -= sWord.TrimEnd.TrimStart.Length
             nDeltaCarat += sNew.TrimEnd.TrimStart.Length
 
-            sPost = sPost.Replace(sWord.TrimEnd.TrimStart, sNew)
+            ' Only the typed word, the first in sPost, is replaced; the text after it stays as it is.
+            sPost = Replace(sPost, sWord.TrimEnd.TrimStart, sNew, 1, 1)
             sText = String.Format("{0}{1}", sPre, sPost)
 
 
@@ -136,7 +137,7 @@ Public Class ucSpellCheckTest
         ' since both may change the text.
         If pCapitalize Then sText = ApplyCapitalizationRule(sText)
 
-        pNewCaret = CIntNull(IIf(nDeltaCarat > 0, pCaretPos + nDeltaCarat, pCaretPos + 1), 0)
+        pNewCaret = CIntNull(pCaretPos + nDeltaCarat + 1, 0)
         Return sText
     End Function
 
@@ -208,6 +209,8 @@ Public Class ucSpellCheckTest
                                 'We've reached the end of the text
                             End If
                             suspendLabel = String.Format("{0}{1}{2}", modStart, modMiddle, modEnd)
+                            ' Later sentence starts build on this one.
+                            modText = suspendLabel
                             capFlag = False
                         End If
                     Case 46, 33, 63 ' "." "!" "?"

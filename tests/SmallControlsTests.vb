@@ -20,8 +20,8 @@ Public Class SmallControlsTests
         Assert.Empty(cancelled)
     End Sub
 
-    ' Job 16: tests/data/correct.tlx corrects "teh" and "dont", also after a one-letter first word;
-    ' tests/data/words.tlx lacks "pateint".
+    ' Job 16: tests/data/correct.tlx corrects "teh" and "dont", also after a one-letter first word,
+    ' and only the word typed, before text that holds it too; tests/data/words.tlx lacks "pateint".
     <Fact>
     Public Sub SpellCheckTest_corrects_listed_words_on_space_and_Enter_capitalises_sentences_checks_on_CtrlF7_and_exits()
         Ui.Run(Sub()
@@ -31,6 +31,10 @@ Public Class SmallControlsTests
                                                rtb = Ctl(Of TextBoxBase)(uc, "rtb")
                                                TypeText(rtb, "a dont ")
                                                Assert.Equal("A don't ", rtb.Text)
+                                               rtb.Text = "cat, not teh dog"
+                                               rtb.Select(0, 0)
+                                               TypeText(rtb, "teh old ")
+                                               Assert.Equal("The old cat, not teh dog", rtb.Text)
                                                rtb.Clear()
                                                TypeText(rtb, "teh pateint is stable. he dont" & vbLf)
                                                Assert.Equal("The pateint is stable. He don't" & vbLf, rtb.Text)
