@@ -249,7 +249,7 @@ Partial Public Class ucPlay
             CheckFilterOption(intTypeFilter)
             GetFilterCombo(intTypeFilter).SelectedIndex = intCurrentIndex
 
-            If dgvTrans.RowCount >= intLastSelectedRowIndex Then dgvTrans.SelectedIndex = intLastSelectedRowIndex
+            If dgvTrans.RowCount > intLastSelectedRowIndex Then dgvTrans.SelectedIndex = intLastSelectedRowIndex
 
             Return True
 
@@ -295,7 +295,7 @@ Partial Public Class ucPlay
             Dim mnuSettings As New ContextMenuStrip
             Dim loc As New Point((lblMnuUtil.Location.X) - 10, lblMnuUtil.Location.Y + 12)
             mnuSettings.Items.AddRange(New ToolStripItem() {m_menuItems(0), New ToolStripSeparator, m_menuItems(1), New ToolStripSeparator, m_menuItems(2)})
-            mnuSettings.Show(lblMnuUtil, loc)
+            mnuSettings.Show(lblMnuUtil.Parent, loc)
 
         Catch ex As Exception
             clsErrorLog.WriteErrorLog(ex, True, "", "", "")

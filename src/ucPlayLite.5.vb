@@ -72,7 +72,7 @@ Partial Public Class ucPlayLite
                 ",lngCountType=" & plngCountType & _
                 ",lngTotalLine=" & CStr(lngNewLineTotal) & _
                 ",lngTotalWord=" & CStr(lngTotalWord) & _
-                ",dteEndTime='" & SysNow() & _
+                ",dteEndTime='" & SysNow().ToString("s") & _
                 "'WHERE autkey=" & plngSessionID
             clsDataAccess.SQLExecCmd(CurrentDatabase, sSQL)
 
@@ -148,9 +148,9 @@ Partial Public Class ucPlayLite
             For Each l As String In pTypeIn.Lines
                 If l = "" Then lngTotalBlankLines += 1
             Next
-            ' One line is subtracted, plus one for each line that is exactly empty. Lines holding
-            ' only spaces are not counted as blank.
-            Return lngTotalLine - 1 - lngTotalBlankLines
+            ' One line is subtracted, plus one for each line that is exactly empty, down to 0. Lines
+            ' holding only spaces are not counted as blank.
+            Return Math.Max(lngTotalLine - 1 - lngTotalBlankLines, 0)
         Catch ex As Exception
             Throw
         End Try
@@ -320,11 +320,12 @@ Partial Public Class ucPlayLite
     ''' removed here.
     ''' </summary>
     Friend Shared Sub RefreshTables(ByVal pDataSet As DataSet)
+        Dim ppw As frmPleaseWait = Nothing
         Try
 
             ' The progress form is created with 25 steps, and PerformStep advances it through the
             ' three table merges.
-            Dim ppw As frmPleaseWait = frmPleaseWait.ShowCalculatedReturnInstance("Refreshing ZalraVio for newly add dictations...", 25)
+            ppw = frmPleaseWait.ShowCalculatedReturnInstance("Refreshing ZalraVio for newly add dictations...", 25)
 
             'diciation
             If Not clsZalravio._ds Is Nothing AndAlso clsZalravio._ds.Tables.Contains("tblDictation") Then
@@ -537,6 +538,8 @@ Partial Public Class ucPlayLite
             ppw.CloseMe()
 
         Catch ex As Exception
+            ' The wait form is closed on a failed merge too.
+            If Not ppw Is Nothing Then ppw.CloseMe()
             Throw
         End Try
     End Sub
@@ -572,9 +575,8 @@ Partial Public Class ucPlayLite
                     Me.cboNarrType.SelectedIndex = intCurrentIndex
             End Select
 
-            ' The previous selection is reselected only when the grid still has at least that many
-            ' rows.
-            If Me.dgvTrans.RowCount >= intLastSelectedRowIndex Then Me.dgvTrans.SelectedIndex = intLastSelectedRowIndex
+            ' The previous selection is reselected only when the grid still has a row at that index.
+            If Me.dgvTrans.RowCount > intLastSelectedRowIndex Then Me.dgvTrans.SelectedIndex = intLastSelectedRowIndex
 
             Return True
 

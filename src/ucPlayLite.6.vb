@@ -50,7 +50,7 @@ Partial Public Class ucPlayLite
             ' Indexes 0 to 2 follow the order set in LoadSettingsContextMenuItems. The separators
             ' are created fresh each time.
             mnuSettings.Items.AddRange(New ToolStripItem() {m_menuItems(0), New ToolStripSeparator, m_menuItems(1), New ToolStripSeparator, m_menuItems(2)})
-            mnuSettings.Show(lblMnuUtil, loc)
+            mnuSettings.Show(lblMnuUtil.Parent, loc)
 
         Catch ex As Exception
             clsErrorLog.WriteErrorLog(ex, True, "", "", "")

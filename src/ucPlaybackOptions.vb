@@ -205,7 +205,7 @@ Public Class ucPlaybackOptions
                         CIntNull(dtr("intFontSize"), 0) & "," & _
                         CBit(dtr("blnDownloadOnLoad")) & "," & _
                         CIntNull(dtr("intCharsPerLine"), 0) & ",'" & _
-                        CDateNull(dtr("dteEarliestDictation"), #1/1/1900#) & "'" & " )")
+                        CDateNull(dtr("dteEarliestDictation"), #1/1/1900#).ToString("s") & "'" & " )")
 
                     ElseIf drState = DataRowState.Modified Then
 
@@ -225,7 +225,7 @@ Public Class ucPlaybackOptions
                         ",intFontSize=" & CIntNull(dtr("intFontSize"), 0) & _
                         ", blnDownLoadOnLoad=" & CBit(dtr("blnDownloadOnLoad")) & _
                         ", intCharsPerLine=" & CIntNull(dtr("intCharsPerLine"), 0) & _
-                        ", dteEarliestDictation='" & CDateNull(dtr("dteEarliestDictation"), #1/1/1900#) & _
+                        ", dteEarliestDictation='" & CDateNull(dtr("dteEarliestDictation"), #1/1/1900#).ToString("s") & _
                         "' WHERE strUserName='" & Replace(CStrNull(dtr("strUserName"), ""), "'", "''") & "'")
 
                     End If
@@ -258,6 +258,8 @@ Public Class ucPlaybackOptions
         Dim Settings As New clsZalravio.sPlaybackSettings
         ' Reads the current row, so null columns fall back to 0, False, empty or 1 January 1900.
         Dim drv As DataRowView = CType(PlaybackOptionsBinding.Current, DataRowView)
+        ' With no row (the load failed) the caller gets Nothing and keeps its settings.
+        If drv Is Nothing Then Return Nothing
 
         With Settings
             .lngFFRWInterval = CLngNull(drv("lngFFRWInterval"), 0)

@@ -255,6 +255,10 @@ Public Class PlayLiteTests
                                    Assert.Equal("Patient is well.|3", Scalar("SELECT strTypedIn||'|'||lngWordCount FROM tblDictation WHERE lngDictID=1"))
                                    Assert.Equal("16|6", Scalar("SELECT lngCharTotal||'|'||lngTotalWord FROM tblDictation_Session"))
                                    Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblDictation WHERE strTypedIn IS NOT NULL AND lngDictID<>4"))
+                                   ' About one line of text and two empty lines: no fewer than 0 lines.
+                                   tb.Text = "Seen today." & vbLf & vbLf & vbLf & "Patient is stable, eating and sleeping well."
+                                   Click(uc, "btnSave")
+                                   Assert.Equal(0, Scalar("SELECT lngLineCount FROM tblDictation WHERE lngDictID=1"))
                                End Sub)
                End Sub)
     End Sub
@@ -339,6 +343,12 @@ Public Class PlayLiteTests
                    Seed()
                    Dim uc As New ucPlayLite
                    Ui.Open(uc, Sub(f)
+                                   ' The menu opens 10 pixels left of the label and 12 below its top.
+                                   Dim lbl As Label = Ctl(Of Label)(uc, "lblMnuUtil")
+                                   [Call](lbl, "OnClick", EventArgs.Empty)
+                                   Dim strip As ToolStrip = CType(Member(uc, "m_menuItems"), ToolStripMenuItem())(0).Owner
+                                   Assert.Equal(lbl.PointToScreen(New Point(-10, 12)), strip.Location)
+                                   strip.Hide()
                                    Dialogs.Click("Yes")
                                    Dialogs.Click("OK")
                                    Utility(uc, "Download All Audio Files")

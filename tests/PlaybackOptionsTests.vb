@@ -38,7 +38,14 @@ Public Class PlaybackOptionsTests
                                       Ctl(Of CheckBox)(po, "chkItalic").Checked = True
                                       Dialogs.Press(f, "Save")
                                   End Sub)
-                   s = ucPlaybackOptions.GetSettings()
+                   ' A day-first date format must not change the date saved.
+                   Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                   Try
+                       s = ucPlaybackOptions.GetSettings()
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                   End Try
                End Sub)
         Dim r As DataRow = Settings()(0)
         Assert.Equal(1, Settings.Count)
