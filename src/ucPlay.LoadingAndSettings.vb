@@ -116,9 +116,9 @@ Partial Public Class ucPlay
     ''' </summary>
     Public ReadOnly Property CharsPerLine() As Integer
         Get
-            If m_wordsPerLine = 0 Then m_wordsPerLine = 65
+            If m_CharsPerLine = 0 Then m_CharsPerLine = 65
 
-            Return m_wordsPerLine
+            Return m_CharsPerLine
         End Get
     End Property
 
@@ -291,7 +291,7 @@ Partial Public Class ucPlay
                 ' Stored raw; FastForwardRewindStep and CharsPerLine supply the defaults for 0.
                 m_RewindOnPauseInterval = CIntNull(dr("lngRWOnPauseInterval"))
                 m_FFRewStep = CIntNull(dr("lngFFRWInterval"))
-                m_wordsPerLine = CIntNull(dr("intCharsPerLine"))
+                m_CharsPerLine = CIntNull(dr("intCharsPerLine"))
                 m_blnDownloadOnLoad = CBoolNull(dr("blnDownloadOnLoad"))
                 m_dteEarliestDictation = CDateNull(dr("dteEarliestDictation"))
                 ' Sentence starts are capitalised while typing only when this is on.
@@ -328,7 +328,7 @@ Partial Public Class ucPlay
             m_RewindOnPause = CBoolNull(m_strctSettings.blnRWOnPause)
             m_RewindOnPauseInterval = CIntNull(m_strctSettings.lngRWOnPauseInterval)
             m_FFRewStep = CIntNull(m_strctSettings.lngFFRWInterval)
-            m_wordsPerLine = CIntNull(m_strctSettings.intCharsPerLine)
+            m_CharsPerLine = CIntNull(m_strctSettings.intCharsPerLine)
             m_blnDownloadOnLoad = CBoolNull(m_strctSettings.blnDownloadOnLoad)
 
         Catch ex As Exception
@@ -362,7 +362,7 @@ Partial Public Class ucPlay
                 .Item("blnItalic") = CBit(m_FontItalic)
                 .Item("intFontSize") = CIntNull(m_FontSize)
                 .Item("blnDownloadOnLoad") = CBit(m_blnDownloadOnLoad)
-                .Item("intCharsPerLine") = CIntNull(m_wordsPerLine)
+                .Item("intCharsPerLine") = CIntNull(m_CharsPerLine)
                 .Item("blnINISynched") = CBit(CBoolNull(dr.Item("blnINISynched")))
                 .Item("blnAutoCapitalization") = CBit(m_blnUseAutoCapitalization)
             End With

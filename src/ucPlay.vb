@@ -73,7 +73,7 @@ Partial Public Class ucPlay
     Private m_RewindOnPause As Boolean
     Private m_RewindOnPauseInterval As Integer
     Private m_UseGlobalHotKeys As Boolean
-    Private m_wordsPerLine As Integer
+    Private m_CharsPerLine As Integer
     Private m_blnPendingRefresh As Boolean
     Private m_blnDownloadOnLoad As Boolean
     ''' <summary>

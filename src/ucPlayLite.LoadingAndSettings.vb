@@ -36,9 +36,9 @@ Partial Public Class ucPlayLite
         Get
             ' A stored 0 becomes 65 in the field itself. A later SynchPlaybackFormSettings
             ' therefore persists 65 for intCharsPerLine.
-            If m_wordsPerLine = 0 Then m_wordsPerLine = 65
+            If m_CharsPerLine = 0 Then m_CharsPerLine = 65
 
-            Return m_wordsPerLine
+            Return m_CharsPerLine
         End Get
     End Property
 
@@ -92,7 +92,7 @@ Partial Public Class ucPlayLite
 #End Region
 
     ''' <summary>
-    ''' The Catch blocks that only rethrow pass errors to the caller. ucPlay_Load logs them there.
+    ''' The Catch blocks that only rethrow pass errors to the caller. ucPlayLite_Load logs them there.
     ''' </summary>
     Private Sub BindData()
         Try
@@ -346,7 +346,7 @@ Partial Public Class ucPlayLite
                 ' FastForwardRewindStep and CharsPerLine getters.
                 m_RewindOnPauseInterval = clsSharedMethod.CIntNull(dr("lngRWOnPauseInterval"))
                 m_FFRewStep = clsSharedMethod.CIntNull(dr("lngFFRWInterval"))
-                m_wordsPerLine = clsSharedMethod.CIntNull(dr("intCharsPerLine"))
+                m_CharsPerLine = clsSharedMethod.CIntNull(dr("intCharsPerLine"))
                 m_blnDownloadOnLoad = clsSharedMethod.CBoolNull(dr("blnDownloadOnLoad"))
                 ' These two values are loaded here but not set by ModifyPlaybackSettings.
                 ' m_dteEarliestDictation is also not written back by SynchPlaybackFormSettings.
@@ -387,7 +387,7 @@ Partial Public Class ucPlayLite
             m_RewindOnPauseInterval = clsSharedMethod.CIntNull(m_strctSettings.lngRWOnPauseInterval)
             m_FFRewStep = clsSharedMethod.CIntNull(m_strctSettings.lngFFRWInterval)
             ' A 0 here becomes 65 the next time CharsPerLine is read.
-            m_wordsPerLine = clsSharedMethod.CIntNull(m_strctSettings.intCharsPerLine)
+            m_CharsPerLine = clsSharedMethod.CIntNull(m_strctSettings.intCharsPerLine)
             m_blnDownloadOnLoad = clsSharedMethod.CBoolNull(m_strctSettings.blnDownloadOnLoad)
 
         Catch ex As Exception
@@ -419,7 +419,7 @@ Partial Public Class ucPlayLite
                     .Item("blnItalic") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_FontItalic))
                     .Item("intFontSize") = clsSharedMethod.CIntNull(m_FontSize)
                     .Item("blnDownloadOnLoad") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_blnDownloadOnLoad))
-                    .Item("intCharsPerLine") = clsSharedMethod.CIntNull(m_wordsPerLine)
+                    .Item("intCharsPerLine") = clsSharedMethod.CIntNull(m_CharsPerLine)
                     ' blnINISynched keeps its current value, normalized through CBit.
                     .Item("blnINISynched") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(dr.Item("blnINISynched")))
                     .Item("blnAutoCapitalization") = clsSharedMethod.CBit(m_blnUseAutoCapitalization)
@@ -515,7 +515,7 @@ Partial Public Class ucPlayLite
     ''' and not rethrown, so a failure part way leaves later steps undone and m_blnLoading is not
     ''' set to False.
     ''' </summary>
-    Private Sub ucPlay_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub ucPlayLite_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
             GUIMode(eGuiMode.stop)
             chkPedingTransOnly.Checked = True
@@ -560,7 +560,7 @@ Partial Public Class ucPlayLite
     ''' Ctrl+Shift+S saves and submits. The click handlers are called directly, so a key still acts
     ''' while its button is disabled.
     ''' </summary>
-    Private Sub ucPlay_KeyDwn(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDwn
+    Private Sub ucPlayLite_KeyDwn(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDwn
         Try
             If e.KeyCode = Keys.F2 Then
                 btnRewind_Click(Me, New EventArgs)

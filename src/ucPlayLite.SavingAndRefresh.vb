@@ -137,20 +137,20 @@ Partial Public Class ucPlayLite
 
     Friend Shared Function GetLineCount(ByVal pTypeIn As TextBoxBase, ByVal pCharsPerLine As Integer) As Long
         Try
-            Dim lngTotalLine As Integer = 0
+            Dim intTotalLine As Integer = 0
             ' Math.Round rounds halves to even. For example, if CharsPerLine were 65, 162
             ' characters give 2.49, which rounds to 2.
-            lngTotalLine = CIntNull(Math.Round(pTypeIn.Text.Trim.Length / pCharsPerLine))
-            If lngTotalLine <= 0 Then
+            intTotalLine = CIntNull(Math.Round(pTypeIn.Text.Trim.Length / pCharsPerLine))
+            If intTotalLine <= 0 Then
                 Return 0
             End If
-            Dim lngTotalBlankLines As Integer = 0
+            Dim intTotalBlankLines As Integer = 0
             For Each l As String In pTypeIn.Lines
-                If l = "" Then lngTotalBlankLines += 1
+                If l = "" Then intTotalBlankLines += 1
             Next
             ' One line is subtracted, plus one for each line that is exactly empty, down to 0. Lines
             ' holding only spaces are not counted as blank.
-            Return Math.Max(lngTotalLine - 1 - lngTotalBlankLines, 0)
+            Return Math.Max(intTotalLine - 1 - intTotalBlankLines, 0)
         Catch ex As Exception
             Throw
         End Try
@@ -248,7 +248,7 @@ Partial Public Class ucPlayLite
     ''' Writes the estimated line and word counts into the current dictation row and commits the
     ''' edit. Errors are logged, not rethrown.
     ''' </summary>
-    Private Sub rtbTypeIn_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTypeIn.Leave
+    Private Sub tbTypeIn_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTypeIn.Leave
         Try
 
             ' With no current dictation there is no row to update.
@@ -256,12 +256,12 @@ Partial Public Class ucPlayLite
 
             Dim drv As DataRowView = DictationBinding.Current
 
-            Dim intLineCount As Long = GetLineCount(tbTypeIn, CharsPerLine)
-            Dim intWordCount As Long = GetWordCount(tbTypeIn)
+            Dim lngLineCount As Long = GetLineCount(tbTypeIn, CharsPerLine)
+            Dim lngWordCount As Long = GetWordCount(tbTypeIn)
 
             With drv
-                .Item("lngLineCount") = intLineCount
-                .Item("lngWordCount") = intWordCount
+                .Item("lngLineCount") = lngLineCount
+                .Item("lngWordCount") = lngWordCount
             End With
 
             DictationBinding.EndEdit()

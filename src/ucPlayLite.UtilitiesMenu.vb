@@ -38,7 +38,7 @@ Partial Public Class ucPlayLite
     End Function
 
 #Region "Context Menu Handlers"
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.Click
+    Private Sub lblMnuUtil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.Click
         Try
 
             ' The three items are built anew on every click: an item moved from the previous strip
@@ -73,7 +73,7 @@ Partial Public Class ucPlayLite
             m_menuItems(2) = New System.Windows.Forms.ToolStripMenuItem("Playback Settings")
             AddHandler m_menuItems(2).Click, AddressOf OnOpenPlaybackSettings
         Catch ex As Exception
-            ' Failures here reach the catch in Label1_Click, which logs them.
+            ' Failures here reach the catch in lblMnuUtil_Click, which logs them.
             Throw
         End Try
     End Sub
@@ -131,7 +131,7 @@ Partial Public Class ucPlayLite
 #End Region
 
 
-    Private Sub Label1_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.MouseEnter
+    Private Sub lblMnuUtil_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.MouseEnter
         Try
             With Me.lblMnuUtil
                 .BackColor = SystemColors.GradientInactiveCaption
@@ -143,7 +143,7 @@ Partial Public Class ucPlayLite
         End Try
     End Sub
 
-    Private Sub Label1_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.MouseLeave
+    Private Sub lblMnuUtil_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMnuUtil.MouseLeave
         Try
             With Me.lblMnuUtil
                 .BackColor = Color.Transparent
@@ -154,7 +154,7 @@ Partial Public Class ucPlayLite
     End Sub
 
 
-    Private Sub rtbTypeIn_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTypeIn.SelectionChanged
+    Private Sub tbTypeIn_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbTypeIn.SelectionChanged
         Me.CaretPosition = Me.tbTypeIn.SelectionStart
     End Sub
 

@@ -121,7 +121,7 @@ Partial Public Class ucPlayLite
 
     Private m_RewindOnPauseInterval As Integer
     Private m_UseGlobalHotKeys As Boolean
-    Private m_wordsPerLine As Integer
+    Private m_CharsPerLine As Integer
 
     Private m_blnPendingRefresh As Boolean
     Private m_blnDownloadOnLoad As Boolean

@@ -49,7 +49,7 @@ Partial Class ucPlaybackOptions
         Me.cboFilterTypes = New qualafen.data.components.ucComboBox
         Me.lblPreferredLoadFilter = New qualafen.data.components.ucLabel
         Me.UcGraphicPanel1 = New qualafen.data.components.ucGraphicPanel(Me.components)
-        Me.txtWordsPerLine = New qualafen.data.components.ucTextBox(Me.components)
+        Me.txtCharsPerLine = New qualafen.data.components.ucTextBox(Me.components)
         Me.lblCharsPerLine = New qualafen.data.components.ucLabel
         Me.UcGraphicPanel3 = New qualafen.data.components.ucGraphicPanel(Me.components)
         Me.dtpEarliest = New qualafen.data.components.ucDateTimePicker
@@ -570,7 +570,7 @@ Partial Class ucPlaybackOptions
         Me.UcGraphicPanel1.ButtonColorCenterPoint = 0.5!
         Me.UcGraphicPanel1.ButtonColorCenterPointOffset = 0.5!
         Me.UcGraphicPanel1.ButtonStyle = qualafen.data.components.ucGraphicPanel.eButtonStyle.home
-        Me.UcGraphicPanel1.Controls.Add(Me.txtWordsPerLine)
+        Me.UcGraphicPanel1.Controls.Add(Me.txtCharsPerLine)
         Me.UcGraphicPanel1.Controls.Add(Me.lblCharsPerLine)
         Me.UcGraphicPanel1.Location = New System.Drawing.Point(0, 35)
         Me.UcGraphicPanel1.Name = "UcGraphicPanel1"
@@ -582,16 +582,16 @@ Partial Class ucPlaybackOptions
         Me.UcGraphicPanel1.TabIndex = 1
         Me.UcGraphicPanel1.ValueMember = Nothing
         '
-        'txtWordsPerLine
+        'txtCharsPerLine
         '
-        Me.txtWordsPerLine.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.txtWordsPerLine.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txtWordsPerLine.ForeColorCurrent = System.Drawing.SystemColors.WindowText
-        Me.txtWordsPerLine.InputType = qualafen.data.components.Validation.modValidator.eInputType.egenerictext
-        Me.txtWordsPerLine.Location = New System.Drawing.Point(168, 4)
-        Me.txtWordsPerLine.Name = "txtWordsPerLine"
-        Me.txtWordsPerLine.Size = New System.Drawing.Size(58, 20)
-        Me.txtWordsPerLine.TabIndex = 1
+        Me.txtCharsPerLine.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.txtCharsPerLine.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCharsPerLine.ForeColorCurrent = System.Drawing.SystemColors.WindowText
+        Me.txtCharsPerLine.InputType = qualafen.data.components.Validation.modValidator.eInputType.egenerictext
+        Me.txtCharsPerLine.Location = New System.Drawing.Point(168, 4)
+        Me.txtCharsPerLine.Name = "txtCharsPerLine"
+        Me.txtCharsPerLine.Size = New System.Drawing.Size(58, 20)
+        Me.txtCharsPerLine.TabIndex = 1
         '
         'lblCharsPerLine
         '
@@ -734,7 +734,7 @@ Partial Class ucPlaybackOptions
     Friend WithEvents cboFilterTypes As qualafen.data.components.ucComboBox
     Friend WithEvents lblPreferredLoadFilter As qualafen.data.components.ucLabel
     Friend WithEvents UcTextBox1 As qualafen.data.components.ucTextBox
-    Friend WithEvents txtWordsPerLine As qualafen.data.components.ucTextBox
+    Friend WithEvents txtCharsPerLine As qualafen.data.components.ucTextBox
     Friend WithEvents UcGraphicPanel1 As qualafen.data.components.ucGraphicPanel
     Friend WithEvents lblCharsPerLine As qualafen.data.components.ucLabel
     Friend WithEvents txtFontHidden As qualafen.data.components.ucTextBox

@@ -152,7 +152,7 @@ Public Class ucPlaybackOptions
     Private Sub Binddata()
 
         Me.chkDownloadStartUp.SetDataBinding(PlaybackOptionsBinding, "blnDownloadOnLoad")
-        Me.txtWordsPerLine.SetDataBinding(PlaybackOptionsBinding, "intCharsPerLine", 10, False, False)
+        Me.txtCharsPerLine.SetDataBinding(PlaybackOptionsBinding, "intCharsPerLine", 10, False, False)
         Me.cboFilterTypes.SetDataBinding(Of clsZalravio.eFilterTypes)(PlaybackOptionsBinding, "lngFilterType")
         Me.txtFFRWStep.SetDataBinding(PlaybackOptionsBinding, "lngFFRWInterval", 5, False, False)
         Me.chkEnablePauseStep.SetDataBinding(PlaybackOptionsBinding, "blnRWOnPause")

@@ -156,13 +156,13 @@ Public Class ucSpellCheckTest
     Friend Shared Function GetWordToEvaluate(ByVal pText As String, ByVal pCaretPos As Integer) As String
         Try
             Dim nChar As Integer = pCaretPos
-            Dim bln As Boolean = False
+            Dim blnFoundStart As Boolean = False
             Dim str As String = ""
 
-            Do Until bln = True
+            Do Until blnFoundStart = True
                 If nChar < pCaretPos Then
                     If nChar <= 0 OrElse pText.Chars(nChar) = " " OrElse pText.Chars(nChar) = ControlChars.Lf OrElse pText.Chars(nChar) = ControlChars.Cr Then
-                        bln = True
+                        blnFoundStart = True
                     End If
 
                 End If
@@ -189,16 +189,16 @@ Public Class ucSpellCheckTest
         Try
             Dim caretIdx As Integer = 0
             Dim capFlag As Boolean = True
-            Dim char_Renamed As Char = Nothing
+            Dim currentChar As Char = Nothing
             Dim modText As String = pText
-            Dim suspendLabel As String = ""
+            Dim capitalizedText As String = ""
             caretIdx = 0
             For caretIdx = 0 To Len(modText) - 1
                 Dim modStart As String = ""
                 Dim modMiddle As String = ""
                 Dim modEnd As String = ""
-                char_Renamed = modText.Chars(caretIdx)
-                Select Case AscW(char_Renamed)
+                currentChar = modText.Chars(caretIdx)
+                Select Case AscW(currentChar)
                     Case Asc("a") To Asc("z") 'Fall through the rest of the letters a - z and capitalize appropriately
                         If capFlag Then
                             modStart = modText.Substring(0, caretIdx)
@@ -208,9 +208,9 @@ Public Class ucSpellCheckTest
                             Else
                                 'We've reached the end of the text
                             End If
-                            suspendLabel = String.Format("{0}{1}{2}", modStart, modMiddle, modEnd)
+                            capitalizedText = String.Format("{0}{1}{2}", modStart, modMiddle, modEnd)
                             ' Later sentence starts build on this one.
-                            modText = suspendLabel
+                            modText = capitalizedText
                             capFlag = False
                         End If
                     Case 46, 33, 63 ' "." "!" "?"
@@ -238,8 +238,8 @@ Public Class ucSpellCheckTest
                         'Do nothing - extended unicode characters
                 End Select
             Next
-            If suspendLabel <> "" Then
-                Return suspendLabel
+            If capitalizedText <> "" Then
+                Return capitalizedText
             End If
             Return modText
         Catch ex As Exception

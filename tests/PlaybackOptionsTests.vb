@@ -29,7 +29,7 @@ Public Class PlaybackOptionsTests
                                       Ctl(Of CheckBox)(po, "chkEnablePauseStep").Checked = True
                                       Ctl(Of Control)(po, "txtRWOnPause").Text = "3"
                                       Pick(Ctl(Of ComboBox)(po, "cboFilterTypes"), "Patient")
-                                      Ctl(Of Control)(po, "txtWordsPerLine").Text = "70"
+                                      Ctl(Of Control)(po, "txtCharsPerLine").Text = "70"
                                       Ctl(Of CheckBox)(po, "chkDownloadStartUp").Checked = True
                                       Ctl(Of DateTimePicker)(po, "dtpEarliest").Value = #1/2/2024#
                                       Dialogs.Answer(Sub(d) ChooseFont(d, "DejaVu Serif", "Bold", "12"))
@@ -63,7 +63,7 @@ Public Class PlaybackOptionsTests
                    Dialogs.Answer(Sub(f)
                                       Dim po As Control = f.Controls(0)
                                       Ctl(Of Control)(po, "txtFFRWStep").Text = "8"
-                                      Ctl(Of Control)(po, "txtWordsPerLine").Text = "70"
+                                      Ctl(Of Control)(po, "txtCharsPerLine").Text = "70"
                                       Pick(Ctl(Of ComboBox)(po, "cboFilterTypes"), "Narrative")
                                       Pick(Ctl(Of ComboBox)(po, "cboFontSize"), "14")
                                       Dialogs.Press(f, "Save")
