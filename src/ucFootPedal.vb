@@ -130,9 +130,9 @@ Public Class ucFootPedal
         Try
             ' Each assignment type is one row per user, with the left, center and right pedals in
             ' its three key columns. Only the first matching row is read.
-            Dim pedalRows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & clsSharedMethod.CIntNull(clsZalravio.eAssignmentTypes.PedalAction, 0))
-            Dim fKeyRows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & clsSharedMethod.CIntNull(clsZalravio.eAssignmentTypes.FKey, 0))
-            Dim modKeyRows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & clsSharedMethod.CIntNull(clsZalravio.eAssignmentTypes.ModifierKey, 0))
+            Dim pedalRows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & clsZalravio.eAssignmentTypes.PedalAction)
+            Dim fKeyRows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & clsZalravio.eAssignmentTypes.FKey)
+            Dim modKeyRows As DataRow() = PedalAssignmentTable.Select("lngAssignmentType=" & clsZalravio.eAssignmentTypes.ModifierKey)
 
             With cboLeftPedal
                 ' Each combo gets its own copy of the lookup table, so the three lists of one kind
@@ -291,15 +291,15 @@ Public Class ucFootPedal
                     .Item("lngAssignmentType") = i
 
                     Select Case i
-                        Case 0
+                        Case clsZalravio.eAssignmentTypes.PedalAction
                             .Item("lngLeftButtonkey") = clsSharedMethod.CIntNull(cboLeftPedal.SelectedValue, 0)
                             .Item("lngCenterButtonKey") = clsSharedMethod.CIntNull(cboCenterPedal.SelectedValue, 0)
                             .Item("lngRightButtonKey") = clsSharedMethod.CIntNull(cboRightPedal.SelectedValue, 0)
-                        Case 1
+                        Case clsZalravio.eAssignmentTypes.FKey
                             .Item("lngLeftButtonkey") = clsSharedMethod.CIntNull(cboLeftFKey.SelectedValue, 0)
                             .Item("lngCenterButtonKey") = clsSharedMethod.CIntNull(cboCenterFKey.SelectedValue, 0)
                             .Item("lngRightButtonKey") = clsSharedMethod.CIntNull(cboRightFKey.SelectedValue, 0)
-                        Case 2
+                        Case clsZalravio.eAssignmentTypes.ModifierKey
                             .Item("lngLeftButtonkey") = clsSharedMethod.CIntNull(cboLeftModKey.SelectedValue, 0)
                             .Item("lngCenterButtonKey") = clsSharedMethod.CIntNull(cboCenterModKey.SelectedValue, 0)
                             .Item("lngRightButtonKey") = clsSharedMethod.CIntNull(cboRightModKey.SelectedValue, 0)

@@ -325,11 +325,11 @@ Partial Public Class ucPlay
             m_FontItalic = m_strctSettings.blnItalic
             rtbTypeIn.Font = TypeInFont()
 
-            m_RewindOnPause = CBoolNull(m_strctSettings.blnRWOnPause)
+            m_RewindOnPause = m_strctSettings.blnRWOnPause
             m_RewindOnPauseInterval = CIntNull(m_strctSettings.lngRWOnPauseInterval)
             m_FFRewStep = CIntNull(m_strctSettings.lngFFRWInterval)
-            m_CharsPerLine = CIntNull(m_strctSettings.intCharsPerLine)
-            m_blnDownloadOnLoad = CBoolNull(m_strctSettings.blnDownloadOnLoad)
+            m_CharsPerLine = m_strctSettings.intCharsPerLine
+            m_blnDownloadOnLoad = m_strctSettings.blnDownloadOnLoad
 
         Catch ex As Exception
             Throw
@@ -360,9 +360,9 @@ Partial Public Class ucPlay
                 .Item("strFontName") = CStrNull(m_FontName)
                 .Item("blnBold") = CBit(m_FontBold)
                 .Item("blnItalic") = CBit(m_FontItalic)
-                .Item("intFontSize") = CIntNull(m_FontSize)
+                .Item("intFontSize") = m_FontSize
                 .Item("blnDownloadOnLoad") = CBit(m_blnDownloadOnLoad)
-                .Item("intCharsPerLine") = CIntNull(m_CharsPerLine)
+                .Item("intCharsPerLine") = m_CharsPerLine
                 .Item("blnINISynched") = CBit(CBoolNull(dr.Item("blnINISynched")))
                 .Item("blnAutoCapitalization") = CBit(m_blnUseAutoCapitalization)
             End With

@@ -22,14 +22,14 @@ Partial Public Class ucPlayLite
                If .currentPosition < FastForwardRewindStep Then   ' 8/7/2008 - 2301 - changed m_dblFFRewStep to only use constant
                   .currentPosition = 0
                Else
-                  .currentPosition -= CDblNull(FastForwardRewindStep, 0)
+                  .currentPosition -= FastForwardRewindStep
                End If
                .play()
             Else
                If .currentPosition < FastForwardRewindStep Then   ' 8/7/2008 - 2301 - changed m_dblFFRewStep to only use constant
                   .currentPosition = 0
                Else
-                  .currentPosition -= CDblNull(FastForwardRewindStep, 0)
+                  .currentPosition -= FastForwardRewindStep
                End If
             End If
          End With
@@ -124,11 +124,11 @@ Partial Public Class ucPlayLite
          ' checked one. Select Case True picks whichever is checked now.
          Select Case True
             Case rdoUser.Checked
-               m_TypeFilter = CIntNull((clsZalravio.eFilterTypes.User), 0)
+               m_TypeFilter = clsZalravio.eFilterTypes.User
             Case rdoPatient.Checked
-               m_TypeFilter = CIntNull((clsZalravio.eFilterTypes.Patient), 0)
+               m_TypeFilter = clsZalravio.eFilterTypes.Patient
             Case rdoNarrType.Checked
-               m_TypeFilter = CIntNull((clsZalravio.eFilterTypes.Narrative), 0)
+               m_TypeFilter = clsZalravio.eFilterTypes.Narrative
          End Select
 
       Catch ex As Exception
@@ -599,11 +599,8 @@ Partial Public Class ucPlayLite
    Public Shared Function GetNarrPlanID(ByVal pDictID As Long, ByVal pForm As String, ByVal pType As String) As Long
       Try
          ' Get the IDs and a few other informative fields into memory
-         Dim lngPlanID, lngFormID, lngTypeID As Long
+         Dim lngFormID, lngTypeID As Long
          Dim sql As String
-         lngFormID = 0
-         lngTypeID = 0
-         lngPlanID = 0
 
          ' Get narr type ID
          sql = String.Format("SELECT lngNarrTypeID FROM {0}.dbo.tblNarrType WHERE strNarrType='{1}'", clsDataAccess.DatabaseName_Oncomaint, If(pType, "").Replace("'", "''"))
@@ -632,9 +629,7 @@ Partial Public Class ucPlayLite
                              "WHERE lngFormID={0} AND lngNarrTypeID={1} AND lngDictID={2}", lngFormID, lngTypeID, pDictID)
          ' Plan details and archived plan details are searched together, so archived dictations
          ' still resolve. The result is 0 when there is no match.
-         lngPlanID = clsDataAccess.GetFieldValue(Of Long)("lngPlanID", , sql)
-
-         Return lngPlanID
+         Return clsDataAccess.GetFieldValue(Of Long)("lngPlanID", , sql)
 
       Catch ex As Exception
          Throw
@@ -643,14 +638,11 @@ Partial Public Class ucPlayLite
    Private Function GetPatValues(ByVal pPlanID As Long) As String
       Try
 
-         Dim sRet As String = ""
          ' The LEFT JOIN with COALESCE gives "0" for each missing stage field, so a plan with no
          ' stage yields "0|0|0".
          Dim sql As String = String.Format("SELECT COALESCE(s.strStageStatus,'0') + '|' + COALESCE(s.strStagePatTreatNum,'0') + '|' + COALESCE(s.strStagePatSSN,'0') AS strPatVals FROM tblNarr_Plan p " & _
                                            "LEFT JOIN tblStage s ON p.lngStageID=s.lngStageID WHERE p.lngPlanID={0}", pPlanID)
-         sRet = clsDataAccess.GetFieldValue(Of String)("strPatVals", , sql)
-
-         Return sRet
+         Return clsDataAccess.GetFieldValue(Of String)("strPatVals", , sql)
 
       Catch ex As Exception
          clsErrorLog.WriteErrorLog(ex, True, "", "", "")

@@ -301,18 +301,18 @@ Partial Public Class ucPlayLite
 
                 m_TypeFilter = clsSharedMethod.CIntNull(dr("lngFilterType"))
 
-                ' A filter type other than 0, 1 or 2 leaves the radio buttons as
+                ' A filter type other than these three leaves the radio buttons as
                 ' LoadFilterControls set them.
                 Select Case m_TypeFilter
-                    Case 0
+                    Case clsZalravio.eFilterTypes.User
                         rdoUser.Checked = True
                         rdoPatient.Checked = False
                         rdoNarrType.Checked = False
-                    Case 1
+                    Case clsZalravio.eFilterTypes.Patient
                         rdoUser.Checked = False
                         rdoPatient.Checked = True
                         rdoNarrType.Checked = False
-                    Case 2  ' NARRTYPE
+                    Case clsZalravio.eFilterTypes.Narrative
                         rdoUser.Checked = False
                         rdoPatient.Checked = False
                         rdoNarrType.Checked = True
@@ -330,12 +330,10 @@ Partial Public Class ucPlayLite
                 m_FontItalic = clsSharedMethod.CBoolNull(dr("blnItalic"))
                 m_FontSize = clsSharedMethod.CIntNull(IIf(clsSharedMethod.CIntNull(dr("intFontSize")) <> 0, clsSharedMethod.CIntNull(dr("intFontSize")), 8))
 
-                font = Nothing
-
                 If m_FontBold AndAlso m_FontItalic Then
-                    font = New Drawing.Font(m_FontName, clsSharedMethod.CIntNull(m_FontSize), System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic)
+                    font = New Drawing.Font(m_FontName, m_FontSize, System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic)
                 Else
-                    font = New Drawing.Font(m_FontName, clsSharedMethod.CIntNull(m_FontSize), CType(IIf(m_FontBold, System.Drawing.FontStyle.Bold, IIf(m_FontItalic, System.Drawing.FontStyle.Italic, System.Drawing.FontStyle.Regular)), System.Drawing.FontStyle))
+                    font = New Drawing.Font(m_FontName, m_FontSize, CType(IIf(m_FontBold, System.Drawing.FontStyle.Bold, IIf(m_FontItalic, System.Drawing.FontStyle.Italic, System.Drawing.FontStyle.Regular)), System.Drawing.FontStyle))
                 End If
                 If Not font Is Nothing Then
                     tbTypeIn.Font = font
@@ -383,12 +381,12 @@ Partial Public Class ucPlayLite
             Dim font As New Drawing.Font(m_FontName, m_FontSize, CType(IIf(m_FontBold, System.Drawing.FontStyle.Bold, System.Drawing.FontStyle.Regular), System.Drawing.FontStyle) Or CType(IIf(m_FontItalic, System.Drawing.FontStyle.Italic, System.Drawing.FontStyle.Regular), System.Drawing.FontStyle))
             tbTypeIn.Font = font
 
-            m_RewindOnPause = clsSharedMethod.CBoolNull(m_strctSettings.blnRWOnPause)
+            m_RewindOnPause = m_strctSettings.blnRWOnPause
             m_RewindOnPauseInterval = clsSharedMethod.CIntNull(m_strctSettings.lngRWOnPauseInterval)
             m_FFRewStep = clsSharedMethod.CIntNull(m_strctSettings.lngFFRWInterval)
             ' A 0 here becomes 65 the next time CharsPerLine is read.
-            m_CharsPerLine = clsSharedMethod.CIntNull(m_strctSettings.intCharsPerLine)
-            m_blnDownloadOnLoad = clsSharedMethod.CBoolNull(m_strctSettings.blnDownloadOnLoad)
+            m_CharsPerLine = m_strctSettings.intCharsPerLine
+            m_blnDownloadOnLoad = m_strctSettings.blnDownloadOnLoad
 
         Catch ex As Exception
             Throw
@@ -397,7 +395,6 @@ Partial Public Class ucPlayLite
     Private Sub SynchPlaybackFormSettings()
         Try
             Dim dr As DataRow
-            dr = Nothing
 
             ' Only the first row is used. FillPBSettingsTable selects rows for a single user name.
             If PlaybackSettings.Rows.Count < 1 Then
@@ -410,16 +407,16 @@ Partial Public Class ucPlayLite
                 With dr
                     .Item("strUserName") = clsSharedMethod.CStrNull(clsZalravio.MyGlobals.Username)
                     .Item("lngFFRWInterval") = clsSharedMethod.CLngNull(m_FFRewStep)
-                    .Item("blnRWOnPause") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_RewindOnPause))
+                    .Item("blnRWOnPause") = clsSharedMethod.CBit(m_RewindOnPause)
                     .Item("lngRWOnPauseInterval") = clsSharedMethod.CLngNull(m_RewindOnPauseInterval)
                     .Item("lngFilterType") = clsSharedMethod.CLngNull(m_TypeFilter)
                     .Item("lngPlaybackSpeed") = clsSharedMethod.CLngNull(tbarSpeed.Value)
                     .Item("strFontName") = clsSharedMethod.CStrNull(m_FontName)
-                    .Item("blnBold") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_FontBold))
-                    .Item("blnItalic") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_FontItalic))
-                    .Item("intFontSize") = clsSharedMethod.CIntNull(m_FontSize)
-                    .Item("blnDownloadOnLoad") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(m_blnDownloadOnLoad))
-                    .Item("intCharsPerLine") = clsSharedMethod.CIntNull(m_CharsPerLine)
+                    .Item("blnBold") = clsSharedMethod.CBit(m_FontBold)
+                    .Item("blnItalic") = clsSharedMethod.CBit(m_FontItalic)
+                    .Item("intFontSize") = m_FontSize
+                    .Item("blnDownloadOnLoad") = clsSharedMethod.CBit(m_blnDownloadOnLoad)
+                    .Item("intCharsPerLine") = m_CharsPerLine
                     ' blnINISynched keeps its current value, normalized through CBit.
                     .Item("blnINISynched") = clsSharedMethod.CBit(clsSharedMethod.CBoolNull(dr.Item("blnINISynched")))
                     .Item("blnAutoCapitalization") = clsSharedMethod.CBit(m_blnUseAutoCapitalization)

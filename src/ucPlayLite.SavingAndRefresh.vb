@@ -30,7 +30,6 @@ Partial Public Class ucPlayLite
             Dim drSession, drDict As DataRow
             Dim dtSession, dtDict As DataTable
             Dim lngCharTotal As Long
-            Dim lngDictID As Long
             Dim lngOldLineTotal, lngCurrDictLineTotal, lngNewLineTotal As Long
             Dim lngOldTotalWord, lngDictTotalWord, lngTotalWord As Long
             ' The session row is keyed by plngSessionID. If the row is missing, the user is
@@ -41,8 +40,7 @@ Partial Public Class ucPlayLite
                 Exit Sub
             End If
             ' The dictation plngDictID's saved strTypedIn is what the character total subtracts.
-            lngDictID = plngDictID
-            dtDict = clsDataAccess.GetDT(CurrentDatabase, String.Format("SELECT * FROM tblDictation WHERE lngDictID={0}", lngDictID))
+            dtDict = clsDataAccess.GetDT(CurrentDatabase, String.Format("SELECT * FROM tblDictation WHERE lngDictID={0}", plngDictID))
             If dtDict Is Nothing OrElse dtDict.Rows.Count < 1 Then
                 MessageBox.Show("Unable to save session totals. Please restart your transcription session.", MyGlobals.Msg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -52,12 +50,8 @@ Partial Public Class ucPlayLite
             ' Example for the character total: a session total of 1000, with 300 trimmed
             ' characters now typed and 120 characters saved earlier for this dictation, gives 1000
             ' + 300 - 120 = 1180.
-            lngCharTotal = 0
-            lngNewLineTotal = 0
-            lngDictTotalWord = 0
-            lngCurrDictLineTotal = 0
             'lngCharTotal means (the old total character count) + (characters typed in this current dictation) - (characters typed in before previous save)
-            lngCharTotal = CLngNull(CLngNull(drSession.Item("lngCharTotal")) + pTypeIn.Text.Trim.Length) - CStrNull(drDict.Item("strTypedIn")).Length
+            lngCharTotal = CLngNull(drSession.Item("lngCharTotal")) + pTypeIn.Text.Trim.Length - CStrNull(drDict.Item("strTypedIn")).Length
             'determine total number of lines for the dictation; this will determine total number of lines for the session
             lngCurrDictLineTotal = CLngNull(pTypeIn.Text.Trim.Length / pCharsPerLine)
             ' Line and word totals for this dictation are added onto the session's stored totals.
@@ -68,10 +62,10 @@ Partial Public Class ucPlayLite
             lngTotalWord = lngOldTotalWord + lngDictTotalWord
             ' All values except the end time are numbers and are concatenated unquoted. The
             ' closing quote after the end time ends the literal before WHERE.
-            sSQL = "UPDATE tblDictation_Session SET lngCharTotal=" & CStr(lngCharTotal) & _
+            sSQL = "UPDATE tblDictation_Session SET lngCharTotal=" & lngCharTotal & _
                 ",lngCountType=" & plngCountType & _
-                ",lngTotalLine=" & CStr(lngNewLineTotal) & _
-                ",lngTotalWord=" & CStr(lngTotalWord) & _
+                ",lngTotalLine=" & lngNewLineTotal & _
+                ",lngTotalWord=" & lngTotalWord & _
                 ",dteEndTime='" & SysNow().ToString("s") & _
                 "'WHERE autkey=" & plngSessionID
             clsDataAccess.SQLExecCmd(CurrentDatabase, sSQL)
@@ -128,8 +122,7 @@ Partial Public Class ucPlayLite
         Try
             ' This counts runs of non-whitespace. "Patient is stable." gives 3, and empty text
             ' gives 0.
-            Dim collection As MatchCollection = Regex.Matches(pTypeIn.Text, "[\S]+")
-            Return collection.Count
+            Return Regex.Matches(pTypeIn.Text, "[\S]+").Count
         Catch ex As Exception
             Throw
         End Try
@@ -273,13 +266,12 @@ Partial Public Class ucPlayLite
     Private Sub mPlayer_PlayStateChange(ByVal sender As Object, ByVal e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent) Handles mPlayer.PlayStateChange
         Try
             Select Case e.newState
-                'MediaEnded
-                Case 8
+                Case WMPLib.WMPPlayState.wmppsMediaEnded
                     UpdatePlayPauseButton()
                     ' Assigning the same URL loads the file again after it ends.
                     mPlayer.URL = mPlayer.URL
-                Case 1
-                    ' State 1 raises the same handler as the global DictationUpdated event, which
+                Case WMPLib.WMPPlayState.wmppsStopped
+                    ' A stop raises the same handler as the global DictationUpdated event, which
                     ' only shows the notification label.
                     OnDictationUpdated(Me, New MessageEventArgs.GeneralMessageEventArgs(clsGlobalEvents.eMessageType.DictationUpdated))
             End Select
@@ -593,11 +585,11 @@ Partial Public Class ucPlayLite
         Try
             Select Case True
                 Case rdoUser.Checked
-                    Return CIntNull(eFilterTypes.User, 0)
+                    Return eFilterTypes.User
                 Case Me.rdoPatient.Checked
-                    Return CIntNull(eFilterTypes.Patient, 0)
+                    Return eFilterTypes.Patient
                 Case Me.rdoNarrType.Checked
-                    Return CIntNull(eFilterTypes.Narrative, 0)
+                    Return eFilterTypes.Narrative
                 Case Else
                     Return 0
             End Select

@@ -21,15 +21,12 @@ Partial Public Class ucPlayLite
 
     Friend Shared Function ReadPreviousSaveCount(ByVal plngDictID As Long, ByVal peCount As clsZalravio.eCountType) As Long
         Try
-
-            Dim lngCount As Long = 0
             ' The column name is always one of two fixed literals, so only the dictation id varies
             ' in the query text. Any count type other than Word reads the line count.
             Dim strDBColumn As String = clsSharedMethod.CStrNull(IIf(peCount = clsZalravio.eCountType.Word, "lngWordCount", "lngLineCount"), "")
             ' The id is formatted from a Long, so it enters the SQL as a plain number. A missing
             ' or null value is passed to CLngNull with a default of 0.
-            lngCount = clsSharedMethod.CLngNull(clsDataAccess.GetFieldValue(strDBColumn, clsDataAccess.enumDatabaseRef.QualafenData, String.Format("SELECT {0} FROM tblDictation WHERE lngDictID={1}", strDBColumn, plngDictID)), 0)
-            Return lngCount
+            Return clsSharedMethod.CLngNull(clsDataAccess.GetFieldValue(strDBColumn, clsDataAccess.enumDatabaseRef.QualafenData, String.Format("SELECT {0} FROM tblDictation WHERE lngDictID={1}", strDBColumn, plngDictID)), 0)
         Catch ex As Exception
             ' Rethrowing with a bare Throw keeps the original stack trace for the caller to log.
             Throw

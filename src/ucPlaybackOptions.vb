@@ -109,7 +109,7 @@ Public Class ucPlaybackOptions
 
         Try
             Dim dt As DataTable
-            Dim strSQL As String = ""
+            Dim strSQL As String
 
             ' Single quotes in the user name are doubled so it stays inside the SQL literal; only
             ' this user's rows are read.
@@ -214,14 +214,14 @@ Public Class ucPlaybackOptions
                         arrSQL.Add("UPDATE tblPlaybackSettings " & _
                         "SET lngFFRWInterval=" & _
                         CStrNull(dtr("lngFFRWInterval"), "") & _
-                        ",blnRWOnPause=" & CStrNull(CBit(dtr("blnRWOnPause")), "") & _
+                        ",blnRWOnPause=" & CBit(dtr("blnRWOnPause")) & _
                         ",lngRWOnPauseInterval=" & _
                         CLngNull(dtr("lngRWOnPauseInterval"), 0) & _
                         ",lngFilterType=" & CLngNull(dtr("lngFilterType"), 0) & _
                         ",lngPlaybackSpeed=" & CLngNull(dtr("lngPlaybackSpeed"), 0) & _
                         ",strFontName='" & Replace(CStrNull(dtr("strFontName"), ""), "'", "''") & _
-                        "',blnBold=" & CStrNull(CBit(dtr("blnBold")), "") & _
-                        ",blnItalic=" & CStrNull(CBit(dtr("blnItalic")), "") & _
+                        "',blnBold=" & CBit(dtr("blnBold")) & _
+                        ",blnItalic=" & CBit(dtr("blnItalic")) & _
                         ",intFontSize=" & CIntNull(dtr("intFontSize"), 0) & _
                         ", blnDownLoadOnLoad=" & CBit(dtr("blnDownloadOnLoad")) & _
                         ", intCharsPerLine=" & CIntNull(dtr("intCharsPerLine"), 0) & _

@@ -157,7 +157,6 @@ Public Class ucSpellCheckTest
         Try
             Dim nChar As Integer = pCaretPos
             Dim blnFoundStart As Boolean = False
-            Dim str As String = ""
 
             Do Until blnFoundStart = True
                 If nChar < pCaretPos Then
@@ -170,9 +169,7 @@ Public Class ucSpellCheckTest
             Loop
 
             If nChar < -1 Then nChar = -1
-            str = pText.Substring(nChar + 1, pCaretPos - Math.Max(nChar, 0))
-
-            Return str
+            Return pText.Substring(nChar + 1, pCaretPos - Math.Max(nChar, 0))
         Catch ex As Exception
             Throw ex
         End Try
@@ -192,7 +189,6 @@ Public Class ucSpellCheckTest
             Dim currentChar As Char = Nothing
             Dim modText As String = pText
             Dim capitalizedText As String = ""
-            caretIdx = 0
             For caretIdx = 0 To Len(modText) - 1
                 Dim modStart As String = ""
                 Dim modMiddle As String = ""
@@ -256,9 +252,7 @@ Public Class ucSpellCheckTest
     ''' <remarks></remarks>
     Public Function Capitalize(ByVal pWord As String) As String
         ' pWord must not be empty; "teh" gives "Teh".
-        Dim str = ""
-        str = CStrNull(pWord.Chars(0), "").ToUpper & pWord.Substring(1)
-        Return str
+        Return CStrNull(pWord.Chars(0), "").ToUpper & pWord.Substring(1)
     End Function
 
 End Class
