@@ -1,4 +1,4 @@
-' ucFootPedal, "PEDAL ASSIGNMENTS": JOBS.md 14. Each pedal has an action, an F-key and a modifier
+' ucFootPedal, "PEDAL ASSIGNMENTS". Each pedal has an action, an F-key and a modifier
 ' combo; the rows are one per assignment type (0 action, 1 F-key, 2 modifier) with the left,
 ' center and right pedal's values.
 Imports System.IO
@@ -26,7 +26,7 @@ Public Class FootPedalTests
         Return String.Join(" ", Rows("SELECT lngAssignmentType||':'||lngLeftButtonKey||','||lngCenterButtonKey||','||lngRightButtonKey FROM tblPedalAssignments WHERE strUserName='tuser' ORDER BY lngAssignmentType, lngPedalAssignID").Cast(Of DataRow).Select(Function(r) r(0).ToString))
     End Function
 
-    ' Job 14: F2=113, F3=114, F4=115; Shift=65536.
+    ' F2=113, F3=114, F4=115; Shift=65536.
     <Fact>
     Public Sub Save_asks_for_every_choice_writes_them_closes_and_reopening_shows_them_with_the_INI_reconciled()
         Ui.Run(Sub()

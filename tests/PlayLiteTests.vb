@@ -1,4 +1,4 @@
-' ucPlayLite, "TRANSCRIBE DICTATION": JOBS.md 1-11, opened as the example opens it, on the data of
+' ucPlayLite, "TRANSCRIBE DICTATION", opened as the example opens it, on the data of
 ' Fixture.Seed (Q1-Q4 are the dictations' questions; Q4 is already transcribed, d2.wav is missing).
 Imports System.IO
 Imports System.Linq
@@ -61,7 +61,6 @@ End Module
 
 Public Class PlayLiteTests
 
-    ' Job 1.
     <Fact>
     Public Sub Open_lists_the_dictations_fills_the_combos_applies_the_stored_settings_and_starts_a_session()
         Ui.Run(Sub()
@@ -97,7 +96,6 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 2.
     <Fact>
     Public Sub Filters_by_user_patient_narrative_type_and_pending_only()
         Ui.Run(Sub()
@@ -118,7 +116,6 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 3.
     <Fact>
     Public Sub Selecting_a_dictation_downloads_its_audio_and_shows_its_length()
         Ui.Run(Sub()
@@ -151,7 +148,7 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 4: d1.wav is 20 seconds long and the step is 5.
+    ' d1.wav is 20 seconds long and the step is 5.
     <Fact>
     Public Sub Play_pause_stop_fast_forward_and_rewind_work_and_clamp_at_both_ends()
         Ui.Run(Sub()
@@ -217,7 +214,6 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 5.
     <Fact>
     Public Sub Typed_text_is_bound_to_the_dictation_leaving_counts_its_words_and_the_count_combo_shows_words_or_lines()
         Ui.Run(Sub()
@@ -237,7 +233,7 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 6: the session's characters are its total, plus the text now, less the text saved before.
+    ' the session's characters are its total, plus the text now, less the text saved before.
     <Fact>
     Public Sub Save_by_button_and_CtrlS_writes_the_text_and_counts_and_updates_the_session_totals()
         Ui.Run(Sub()
@@ -263,7 +259,7 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 7: Q1 and Q3 make up narrative plan 1.
+    ' Q1 and Q3 make up narrative plan 1.
     <Fact>
     Public Sub Save_and_submit_marks_transcribed_and_finishes_the_plan_only_when_none_of_it_is_left()
         Ui.Run(Sub()
@@ -284,7 +280,7 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 8: the grid's right-click menu item "Delete transcription" calls OnDeleteTranscription
+    ' the grid's right-click menu item "Delete transcription" calls OnDeleteTranscription
     ' (Mono's ContextMenu.Show blocks the thread, so the item's handler is called directly).
     <Fact>
     Public Sub Delete_asks_then_marks_deleted_and_removes_the_audio_file_and_No_leaves_both()
@@ -309,7 +305,6 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 9.
     <Fact>
     Public Sub Refresh_by_the_new_dictations_link_brings_new_dictations_users_and_patients_and_keeps_the_filter()
         Ui.Run(Sub()
@@ -336,7 +331,7 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 10: opening downloads d1.wav; d2.wav is missing, so two are left to download.
+    ' opening downloads d1.wav; d2.wav is missing, so two are left to download.
     <Fact>
     Public Sub Utilities_Download_All_Audio_Files_asks_and_tells_how_many_it_downloaded()
         Ui.Run(Sub()
@@ -414,7 +409,7 @@ Public Class PlayLiteTests
                End Sub)
     End Sub
 
-    ' Job 11: first for a user with no settings row (an insert), then for the same user (an update).
+    ' first for a user with no settings row (an insert), then for the same user (an update).
     <Fact>
     Public Sub Exit_saves_the_playback_settings_as_a_new_row_then_as_an_update()
         Ui.Run(Sub()

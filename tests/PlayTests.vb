@@ -1,9 +1,9 @@
-' ucPlay, "TRANSCRIBE DICTATION" with spell checking: JOBS.md 12, and the paths of jobs 2, 6 and 7
+' ucPlay, "TRANSCRIBE DICTATION" with spell checking, and the filters, Save and Save and Submit
 ' that ucPlay runs through its own handlers (its one-filter sFilter, its Save), on Fixture.Seed's data.
 
 Public Class PlayTests
 
-    ' Job 12: tests/data/correct.tlx corrects "teh" and "dont"; tests/data/words.tlx lacks "pateint".
+    ' tests/data/correct.tlx corrects "teh" and "dont"; tests/data/words.tlx lacks "pateint".
     ' Sentence starts are capitalised only when the user's auto-capitalisation setting is on.
     <Fact>
     Public Sub Typing_corrects_listed_words_capitalises_when_the_setting_is_on_and_CtrlF7_checks_spelling()
@@ -26,8 +26,7 @@ Public Class PlayTests
         Next
     End Sub
 
-    ' Jobs 2, 6 and 7 through ucPlay's own filter and save.
-    <Fact>
+        <Fact>
     Public Sub Filters_save_and_submit_through_its_own_handlers()
         Ui.Run(Sub()
                    Seed()

@@ -1,4 +1,4 @@
-' ucPlaybackOptions, "EDIT PLAYBACK SETTINGS", through ucPlaybackOptions.GetSettings: JOBS.md 13.
+' ucPlaybackOptions, "EDIT PLAYBACK SETTINGS", through ucPlaybackOptions.GetSettings.
 Imports System.Linq
 
 Public Class PlaybackOptionsTests
@@ -14,7 +14,7 @@ Public Class PlaybackOptionsTests
         Dialogs.Press(d, "OK")
     End Sub
 
-    ' Job 13: every setting edited, the font through the font dialog.
+    ' every setting edited, the font through the font dialog.
     <Fact>
     Public Sub Save_updates_the_users_settings_and_GetSettings_returns_them()
         Dim s As clsZalravio.sPlaybackSettings = Nothing

@@ -1,8 +1,7 @@
-' ucReportDateSelect (JOBS.md 15), ucSpellCheckTest (16) and ucSpellcheckSettings (17).
+' ucReportDateSelect, ucSpellCheckTest and ucSpellcheckSettings.
 
 Public Class SmallControlsTests
 
-    ' Job 15.
     <Fact>
     Public Sub GetDateRange_gives_from_and_to_on_OK_and_nothing_on_Cancel()
         Dim ok As List(Of Date) = Nothing, cancelled As List(Of Date) = Nothing
@@ -20,7 +19,7 @@ Public Class SmallControlsTests
         Assert.Empty(cancelled)
     End Sub
 
-    ' Job 16: tests/data/correct.tlx corrects "teh" and "dont", also after a one-letter first word,
+    ' tests/data/correct.tlx corrects "teh" and "dont", also after a one-letter first word,
     ' and only the word typed, before text that holds it too; tests/data/words.tlx lacks "pateint".
     <Fact>
     Public Sub SpellCheckTest_corrects_listed_words_on_space_and_Enter_capitalises_sentences_checks_on_CtrlF7_and_exits()
@@ -46,7 +45,6 @@ Public Class SmallControlsTests
                End Sub)
     End Sub
 
-    ' Job 17.
     <Fact>
     Public Sub SpellcheckSettings_opens_as_an_empty_panel_of_its_designed_size()
         Ui.Run(Sub()
