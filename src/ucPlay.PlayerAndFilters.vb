@@ -336,6 +336,9 @@ Partial Public Class ucPlay
 
             If chkPedingTransOnly.Checked Then lst.Add("blnTranscribed=0")
 
+            ' The grid and the bound type-in box go out of step when the selected row's index is past
+            ' the rows the new filter leaves, so the selection goes back to the first row first.
+            DictationBinding.Position = 0
             DictationBinding.Filter = Join(lst.ToArray, " AND ")
 
         Catch ex As Exception

@@ -478,6 +478,9 @@ Partial Public Class ucPlayLite
          Else
             sBindingFilter.blnPendingTransOnly = False
          End If
+         ' The grid and the bound type-in box go out of step when the selected row's index is past the
+         ' rows the new filter leaves, so the selection goes back to the first row first.
+         DictationBinding.Position = 0
          If lst.Count > 0 Then
             ' Example result: blnDeleted=0 AND sUserName='x' AND blnTranscribed=0.
             DictationBinding.Filter = Join(lst.ToArray, " AND ")

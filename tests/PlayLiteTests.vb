@@ -102,8 +102,11 @@ Public Class PlayLiteTests
                    Seed()
                    Dim uc As New ucPlayLite
                    Ui.Open(uc, Sub(f)
+                                   ' The second row selected, a filter that leaves one row moves to it.
+                                   SelectRow(uc, "Q2")
                                    Pick(Ctl(Of ComboBox)(uc, "cboUsers"), "Smith, Anna")
                                    Assert.Equal("Q3", Listed(uc))
+                                   Assert.Equal("Q3", CType(uc.DictationBinding.Current, DataRowView)("strQuestion"))
                                    Ctl(Of RadioButton)(uc, "rdoPatient").PerformClick()
                                    Pick(Ctl(Of ComboBox)(uc, "cboPatients"), "Green, Carl")
                                    Assert.Equal("Q2,Q3", Listed(uc))
