@@ -257,8 +257,9 @@ Namespace qualafen.data
             prg.Refresh()
         End Sub
 
+        ' Under Mono a form shown while a dialog runs stays on screen after Close; Dispose takes it down.
         Public Sub CloseMe()
-            Close()
+            Dispose()
         End Sub
     End Class
 
