@@ -227,6 +227,7 @@ Namespace qualafen.data
 
         Private lbl As New Label
         Private prg As New ProgressBar
+        Private focusBefore As Control
 
         Private Sub New(ByVal pText As String, ByVal pSteps As Integer)
             Text = DllDeclarations.MyGlobals.Msg
@@ -240,6 +241,13 @@ Namespace qualafen.data
             prg.Step = 1
             Controls.Add(lbl)
             Controls.Add(prg)
+            ' Show takes the focus; the control that had it gets it back in CloseMe.
+            For Each f As Form In Application.OpenForms
+                If f.ContainsFocus Then focusBefore = f
+            Next
+            While TypeOf focusBefore Is ContainerControl AndAlso DirectCast(focusBefore, ContainerControl).ActiveControl IsNot Nothing
+                focusBefore = DirectCast(focusBefore, ContainerControl).ActiveControl
+            End While
             Show()
             Refresh()
         End Sub
@@ -260,6 +268,7 @@ Namespace qualafen.data
         ' Under Mono a form shown while a dialog runs stays on screen after Close; Dispose takes it down.
         Public Sub CloseMe()
             Dispose()
+            If focusBefore IsNot Nothing Then focusBefore.Focus()
         End Sub
     End Class
 
